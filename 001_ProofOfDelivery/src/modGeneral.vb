@@ -1,0 +1,82 @@
+Imports System.IO
+Imports System.Reflection
+
+Imports Microsoft.Win32
+Imports System
+Imports System.Text
+Imports System.Security.Cryptography
+
+
+Module modGeneral
+
+    Public g_objSettings As clsSettings
+    Public g_objDatabaseLockObj As Object = New Object
+
+    Public g_intVehicleID As Integer
+    Public g_intEmployeeID As Integer
+
+
+    Public Sub SetCursorWait()
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+    End Sub
+
+    Public Sub SetCursorNormal()
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+    End Sub
+
+    Public Function GetAppFolder() As String
+        Return Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase)
+    End Function
+
+    Public Function GetAppExe() As String
+        Return Path.GetFileName([Assembly].GetExecutingAssembly().GetName().CodeBase)
+    End Function
+
+    Public Function GetBackupFolder() As String
+        ' If IPSM is running then put back ups in the regular location
+        If System.IO.Directory.Exists("\IPSM\") Then
+            Return "\IPSM\Settings Backup\Proof of Delivery"
+        Else
+            Return "\My Documents\Mobile Delivery\Backups"
+        End If
+    End Function
+
+    Public Function GetPhotoFolder() As String
+        Return Path.Combine(GetAppFolder, "Photos")
+    End Function
+
+    Public Function GetPhotoFileName(Optional ByVal strInvoiceNum As String = "") As String
+        Dim strDir = GetPhotoFolder()
+        If Not Directory.Exists(strDir) Then
+            Directory.CreateDirectory(strDir)
+        End If
+
+        Dim strFile As String
+        Dim i As Integer
+        Do
+            i += 1
+            strFile = strInvoiceNum & "_" & i & ".jpg"
+
+        Loop Until File.Exists(Path.Combine(strDir, strFile)) = False
+
+        Return strFile
+    End Function
+
+    Public Function MD5(ByVal strText As String) As String
+        'This gives us the hash as bytes, we need to encode the bytes as a string
+        Dim objEncUTF8 As New UTF8Encoding()
+        Dim bytesMessage As Byte() = objEncUTF8.GetBytes(strText)
+
+        Dim md5Hasher As New MD5CryptoServiceProvider()
+        Dim bytesHash As Byte() = md5Hasher.ComputeHash(bytesMessage)
+
+        'This encodes the bytes as a string
+        Dim builder As New StringBuilder(bytesHash.Length * 2)
+        For Each bytHash As Byte In bytesHash
+            builder.Append(bytHash.ToString("X02"))
+        Next
+
+        Return builder.ToString
+    End Function
+
+End Module
