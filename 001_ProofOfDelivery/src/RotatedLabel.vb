@@ -148,3 +148,10 @@ Public Class RotatedLabel
     End Sub
 
 End Class
+
+''' <summary>
+''' Values for TextRotation, in quarter turns counterclockwise.
+''' </summary>
+Public Enum RotatedLabelDirection
+    Clockwise = 2
+End Enum

@@ -88,12 +88,12 @@ Public Class clsMasterDataUpdateTask
     ''' file deletes and the template step ends the run before "Complete" is reported.
     ''' </summary>
     Protected Overrides Sub DoWork()
-        UpdateStatus(UpdateStatus.Contacting, "Contacting server")
+        UpdateStatus(ProofOfDelivery.UpdateStatus.Contacting, "Contacting server")
 
         Using objSource As New clsUpdateSource(m_strPrefix, m_strName, m_strAddress)
             objSource.Initialize()
 
-            UpdateStatus(UpdateStatus.Processing, "Setting time")
+            UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Setting time")
 
             ' This is the server time, derived from the time fetched in Initialize. Key also
             ' depends on it, so the device clock is set before any authenticated call.
@@ -104,13 +104,13 @@ Public Class clsMasterDataUpdateTask
             ' Only returns whose invoice number matches this source's prefix are sent here.
             ' Returns for other prefixes stay in the database for their own source's run.
             If m_blnUploadReturns Then
-                UpdateStatus(UpdateStatus.Processing, "Uploading returns")
+                UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Uploading returns")
                 Using scConnection As SqlCeConnection = SQLCEConnect()
                     Dim dctReturns As Dictionary(Of String, DataTable) = ExportReturns(scConnection)
                     If dctReturns.ContainsKey(objSource.Prefix) Then
                         Using dtReturns As DataTable = dctReturns.Item(objSource.Prefix)
                             For Each drReturn As DataRow In dtReturns.Rows
-                                Using dtPhotos As DataTable = ExportReturnPhotos(scConnection, CInt(drReturn("ReturnID")))
+                                Using dtPhotos As DataTable = ExportPhotos(scConnection, SQLCECreateParameter("@ReturnID", SqlDbType.Int, CInt(drReturn("ReturnID"))))
                                     ' The local return row and its photos are deleted only after
                                     ' this call returns. If the upload throws, the return stays
                                     ' and is sent again on a later run.
@@ -137,7 +137,7 @@ Public Class clsMasterDataUpdateTask
             End If
 
             If m_blnUploadPhotos Then
-                UpdateStatus(UpdateStatus.Processing, "Uploading photos")
+                UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Uploading photos")
                 Using scConnection As SqlCeConnection = SQLCEConnect()
                     ' General photos are not filtered by prefix. Each one is deleted right after
                     ' upload, so only the first source to run receives it.
@@ -157,7 +157,7 @@ Public Class clsMasterDataUpdateTask
             End If
 
             If m_blnDownloadVehicles Then
-                UpdateStatus(UpdateStatus.Processing, "Downloading vehicles")
+                UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Downloading vehicles")
                 ' A failed download throws before the import clears the table, so the existing
                 ' local vehicles are kept.
                 Using dtVehicles As DataTable = objSource.SyncService.GetVehicleDataTable(objSource.Key)
@@ -166,14 +166,14 @@ Public Class clsMasterDataUpdateTask
             End If
 
             If m_blnDownloadEmployees Then
-                UpdateStatus(UpdateStatus.Processing, "Downloading employees")
+                UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Downloading employees")
                 Using dtEmployees As DataTable = objSource.SyncService.GetEmployeeDataTable(objSource.Key)
                     ImportEmployee(dtEmployees)
                 End Using
             End If
 
             If m_blnDownloadPaymentTypes Then
-                UpdateStatus(UpdateStatus.Processing, "Downloading payment types")
+                UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Downloading payment types")
                 Using dtTypes As DataTable = objSource.SyncService.GetPaymentTypeDataTable(objSource.Key)
                     ImportPaymentTypes(dtTypes)
                 End Using
@@ -183,7 +183,7 @@ Public Class clsMasterDataUpdateTask
             ' "Complete".
             Try
                 If m_blnDownloadReturnTemplates Then
-                    UpdateStatus(UpdateStatus.Processing, "Downloading return templates")
+                    UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Downloading return templates")
                     Using dtTemplates As DataTable = objSource.SyncService.GetReturnTemplateDataTable(objSource.Key)
                         ImportReturnTemplates(dtTemplates)
                     End Using
@@ -194,14 +194,14 @@ Public Class clsMasterDataUpdateTask
 
         End Using
 
-        UpdateStatus(UpdateStatus.Complete, "Complete")
+        UpdateStatus(ProofOfDelivery.UpdateStatus.Complete, "Complete")
     End Sub
 
     ''' <summary>
     ''' The length goes through CInt, so a file over Integer.MaxValue bytes throws. A zero-length
     ''' file gives an empty array, because bteImage(-1) has no elements.
     ''' </summary>
-    Private Function ReadFileBytes(ByVal strFileName As String) As Byte()
+    Private Shared Function ReadFileBytes(ByVal strFileName As String) As Byte()
         Dim lngSize As Integer = CInt(New FileInfo(strFileName).Length)
         Dim bteImage(lngSize - 1) As Byte
 
@@ -314,11 +314,12 @@ Public Class clsMasterDataUpdateTask
     End Sub
 
     ''' <summary>
-    ''' Adds the file contents to each picture row as "Image". The ID columns are dropped before
-    ''' upload, while FileName stays in the table.
+    ''' Reads the pictures spFilter selects (a return's or a delivery event's) and adds the file
+    ''' contents to each picture row as "Image". The ID columns are dropped before upload, while
+    ''' FileName stays in the table.
     ''' </summary>
-    Private Function ExportReturnPhotos(ByVal scConnection As SqlCeConnection, ByVal intReturnID As Integer) As DataTable
-        Dim dtPicture As DataTable = clsDbPicture.SelectDataTable(scConnection, New SqlCeParameter() {SQLCECreateParameter("@ReturnID", SqlDbType.Int, intReturnID)})
+    Friend Shared Function ExportPhotos(ByVal scConnection As SqlCeConnection, ByVal spFilter As SqlCeParameter) As DataTable
+        Dim dtPicture As DataTable = clsDbPicture.SelectDataTable(scConnection, New SqlCeParameter() {spFilter})
 
         dtPicture.Columns.Add(New DataColumn("Image", GetType(Byte())))
 

@@ -13,18 +13,18 @@ Public Class clsSoftwareUpdateTask
     Protected Overrides Sub DoWork()
         Dim objUpdate As New SoftwareUpdate.UpdateController(g_objSettings.SoftwareUpdateUrl)
 
-        UpdateStatus(UpdateStatus.Contacting, "Checking for updates")
+        UpdateStatus(ProofOfDelivery.UpdateStatus.Contacting, "Checking for updates")
 
         If objUpdate.DownloadUpdate() Then
-            UpdateStatus(UpdateStatus.Processing, "Updating")
+            UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Updating")
 
-            ' CodeBase is the location of the running assembly, which is what the update replaces.
-            objUpdate.PerformUpdate(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+            ' Location is the path of the running assembly, which is what the update replaces.
+            objUpdate.PerformUpdate(System.Reflection.Assembly.GetExecutingAssembly.Location)
 
             ' The new code is used only after the application restarts.
-            UpdateStatus(UpdateStatus.RestartRequired, "Restart required")
+            UpdateStatus(ProofOfDelivery.UpdateStatus.RestartRequired, "Restart required")
         Else
-            UpdateStatus(UpdateStatus.Complete, "Complete")
+            UpdateStatus(ProofOfDelivery.UpdateStatus.Complete, "Complete")
         End If
     End Sub
 End Class

@@ -11,7 +11,7 @@ Public Class clsUpdateSettingsTask
     ''' </summary>
     Protected Overrides Sub DoWork()
         If g_objSettings.GpsValtatiaApiUrl.Length > 0 And g_objSettings.GpsDestination = clsSettings.GpsUploadDestination.ValtatiaGPS Then
-            UpdateStatus(UpdateStatus.Processing, "Syncing settings")
+            UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Syncing settings")
 
             Using objWebService As New ValtatiaGps.API
                 Dim valtatiaConfig As ValtatiaGps.DeviceParameters
@@ -43,7 +43,7 @@ Public Class clsUpdateSettingsTask
                 g_objSettings.SaveSettings()
             End Using
 
-            UpdateStatus(UpdateStatus.Complete, "Complete")
+            UpdateStatus(ProofOfDelivery.UpdateStatus.Complete, "Complete")
         End If
     End Sub
 End Class

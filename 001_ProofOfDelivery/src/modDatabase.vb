@@ -272,6 +272,66 @@ Friend Module modDatabase
     End Sub
 
     <DebuggerStepThrough()> _
+    Public Sub SQLCEExecuteSQLStatement(ByVal strSQL As String, ByVal ParamArray aspParams() As SqlCeParameter)
+        Using scConnection As SqlCeConnection = SQLCEConnect()
+            SQLCEExecuteSQLStatement(strSQL, scConnection, aspParams)
+            scConnection.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the caller's connection and leaves it open.
+    ''' </summary>
+    <DebuggerStepThrough()> _
+    Public Sub SQLCEExecuteSQLStatement(ByVal strSQL As String, ByVal scConnection As SqlCeConnection, ByVal ParamArray aspParams() As SqlCeParameter)
+        Using scCommand As SqlCeCommand = SQLCECreateCommand(strSQL, scConnection, aspParams)
+            scCommand.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    <DebuggerStepThrough()> _
+    Public Function SQLCEReturnScalar(ByVal strSQL As String, ByVal scConnection As SqlCeConnection, ByVal ParamArray aspParams() As SqlCeParameter) As Object
+        Using scCommand As SqlCeCommand = SQLCECreateCommand(strSQL, scConnection, aspParams)
+            Return scCommand.ExecuteScalar()
+        End Using
+    End Function
+
+    <DebuggerStepThrough()> _
+    Public Function SQLCEReturnDataTable(ByVal strTableName As String, ByVal strSQL As String, ByVal aspParams() As SqlCeParameter) As DataTable
+        Using scConnection As SqlCeConnection = SQLCEConnect()
+            SQLCEReturnDataTable = SQLCEReturnDataTable(strTableName, strSQL, scConnection, aspParams)
+            scConnection.Close()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The table is named strTableName. Runs on the caller's connection and leaves it open.
+    ''' </summary>
+    <DebuggerStepThrough()> _
+    Public Function SQLCEReturnDataTable(ByVal strTableName As String, ByVal strSQL As String, ByVal scConnection As SqlCeConnection, ByVal aspParams() As SqlCeParameter) As DataTable
+        Dim dtTable As New DataTable(strTableName)
+
+        Using scCommand As SqlCeCommand = SQLCECreateCommand(strSQL, scConnection, aspParams)
+            Using scDataAdapter As SqlCeDataAdapter = New SqlCeDataAdapter(scCommand)
+                scDataAdapter.Fill(dtTable)
+            End Using
+        End Using
+
+        Return dtTable
+    End Function
+
+    Private Function SQLCECreateCommand(ByVal strSQL As String, ByVal scConnection As SqlCeConnection, ByVal aspParams() As SqlCeParameter) As SqlCeCommand
+        Dim scCommand As SqlCeCommand = New SqlCeCommand(strSQL, scConnection)
+        scCommand.CommandType = CommandType.Text
+
+        For Each paramItem As SqlCeParameter In aspParams
+            scCommand.Parameters.Add(paramItem)
+        Next
+
+        Return scCommand
+    End Function
+
+    <DebuggerStepThrough()> _
     Public Function SQLCECreateParameter( _
         ByVal strName As String, _
         ByVal sdtType As SqlDbType, _

@@ -20,4 +20,15 @@ Module modDateTime
     Public Declare Function GetSystemTime Lib "CoreDll.dll" (ByRef lpSystemTime As SYSTEMTIME) As UInteger
     Public Declare Function SetSystemTime Lib "CoreDll.dll" (ByRef lpSystemTime As SYSTEMTIME) As UInteger
 
+    ''' <summary>
+    ''' Sets the device clock to dtUtcTime, a UTC time.
+    ''' </summary>
+    Public Sub SetSystemDateTime(ByVal dtUtcTime As DateTime)
+        Dim stTime As New SYSTEMTIME With { _
+            .wYear = dtUtcTime.Year, .wMonth = dtUtcTime.Month, .wDayOfWeek = dtUtcTime.DayOfWeek, .wDay = dtUtcTime.Day, _
+            .wHour = dtUtcTime.Hour, .wMinute = dtUtcTime.Minute, .wSecond = dtUtcTime.Second, .wMilliseconds = dtUtcTime.Millisecond}
+
+        SetSystemTime(stTime)
+    End Sub
+
 End Module

@@ -25,11 +25,11 @@ Module modGeneral
     End Sub
 
     Public Function GetAppFolder() As String
-        Return Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase)
+        Return Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location)
     End Function
 
     Public Function GetAppExe() As String
-        Return Path.GetFileName([Assembly].GetExecutingAssembly().GetName().CodeBase)
+        Return Path.GetFileName([Assembly].GetExecutingAssembly().Location)
     End Function
 
     Public Function GetBackupFolder() As String
@@ -77,6 +77,18 @@ Module modGeneral
         Next
 
         Return builder.ToString
+    End Function
+
+    ''' <summary>
+    ''' True when the MD5 of the salt's bytes followed by the password's UTF-8 bytes is the stored
+    ''' hash.
+    ''' </summary>
+    Public Function AuthenticatePassword(ByVal strPassword As String, ByVal abytHash() As Byte, ByVal abytSalt() As Byte) As Boolean
+        Dim abytSalted As Byte() = abytSalt.Concat(Encoding.UTF8.GetBytes(strPassword)).ToArray
+
+        Using md5Hasher As New MD5CryptoServiceProvider()
+            Return md5Hasher.ComputeHash(abytSalted).SequenceEqual(abytHash)
+        End Using
     End Function
 
 End Module

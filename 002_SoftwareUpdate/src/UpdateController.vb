@@ -59,7 +59,7 @@ Public Class UpdateController
                 End If
                 Dim lngContentLen As Integer = httResponse.ContentLength
                 Dim bData(4095) As Byte, iBytes As Integer
-                Using ssSave As IO.FileStream = IO.File.Create(IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase), "install.cab"))
+                Using ssSave As IO.FileStream = IO.File.Create(IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "install.cab"))
                     Using sPage As IO.Stream = httResponse.GetResponseStream
                         Do
                             'Read a pile of the remote file
@@ -95,7 +95,7 @@ Public Class UpdateController
     Public Sub PerformUpdate(ByVal strExecutable As String)
         If Not m_blnUpdateDownloaded Then Throw New UpdateException("No update downloaded.")
         Call SaveUpdateJob(strExecutable)
-        Dim strDir As String = New IO.FileInfo(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase).DirectoryName
+        Dim strDir As String = New IO.FileInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).DirectoryName
         'Copy the assembly to a temp file
         IO.File.Copy(IO.Path.Combine(strDir, "SoftwareUpdate.exe"), IO.Path.Combine(strDir, "update.exe"))
         'Save the update timestamp to disk.
@@ -105,7 +105,7 @@ Public Class UpdateController
             With proUpdate
                 .StartInfo.FileName = IO.Path.Combine(strDir, "update.exe")
                 .StartInfo.UseShellExecute = False
-                .StartInfo.WorkingDirectory = New IO.FileInfo(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase).DirectoryName
+                .StartInfo.WorkingDirectory = New IO.FileInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).DirectoryName
                 .Start()
             End With
         End Using
@@ -116,7 +116,7 @@ Public Class UpdateController
     ''' </summary>
     ''' <remarks>This method is only needed if you want to clean up the temporary installation files manually.</remarks>
     Public Shared Sub Cleanup()
-        Dim strDir As String = New IO.FileInfo(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase).DirectoryName
+        Dim strDir As String = New IO.FileInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).DirectoryName
         Try
             If IO.File.Exists(IO.Path.Combine(strDir, "install.cab")) Then IO.File.Delete(IO.Path.Combine(strDir, "install.cab"))
         Catch Ex As Exception
@@ -135,7 +135,7 @@ Public Class UpdateController
     End Sub
 
     Private Sub SaveUpdateJob(ByVal strExecutable As String)
-        Dim strFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase), "update.xml")
+        Dim strFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "update.xml")
         Dim xmlFile As New XmlDocument()
         'Do not resolve external resources
         xmlFile.XmlResolver = Nothing
@@ -148,7 +148,7 @@ Public Class UpdateController
     End Sub
 
     Private Sub LoadUpdateTimestamp()
-        Dim strFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase), "installdate.xml")
+        Dim strFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "installdate.xml")
         Dim xmlFile As New XmlDocument()
         'Do not resolve external resources
         xmlFile.XmlResolver = Nothing
@@ -163,12 +163,12 @@ Public Class UpdateController
             End Try
         Else
             'Revert to the executable date instead.
-            m_dLastUpdateTimestamp = IO.File.GetLastWriteTime(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+            m_dLastUpdateTimestamp = IO.File.GetLastWriteTime(System.Reflection.Assembly.GetExecutingAssembly.Location)
         End If
     End Sub
 
     Private Sub SaveUpdateTimestamp()
-        Dim strFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase), "installdate.xml")
+        Dim strFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "installdate.xml")
         Dim xmlFile As New XmlDocument()
         'Do not resolve external resources
         xmlFile.XmlResolver = Nothing

@@ -33,7 +33,7 @@ Public Class frmUpdate
         'Get our installation directory. The update assembly should be located inside our main folder.
         Dim strInstallDir As String
         Try
-            strInstallDir = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+            strInstallDir = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
         Catch Ex As Exception
             MsgBox("Install Failed!" & vbNewLine & "Failed to get installer path.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, "Install Error")
             Return

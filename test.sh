@@ -1,0 +1,12 @@
+#!/usr/bin/env bash
+# Builds everything (the stand-ins, both programs, libCoreDll.so and the tests) and runs the tests
+# under Mono, with a virtual display when there is none.
+set -eo pipefail
+cd "$(dirname "$0")"
+dotnet build tests/Tests.vbproj -c Release
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+run=(mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" tests/bin/Release/net48/Tests.dll)
+[ -n "${DISPLAY:-}" ] || run=(xvfb-run -a "${run[@]}")
+MONO_IOMAP=all "${run[@]}" | tee /tmp/pod-tests.log
+grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*' /tmp/pod-tests.log | tail -1 |
+  awk -F'[:,] *' '{ print $2 - $4 - $6 " passed, " $4 + $6 " failed" }'
