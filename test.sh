@@ -5,7 +5,7 @@ set -eo pipefail
 cd "$(dirname "$0")"
 dotnet build tests/Tests.vbproj -c Release
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
-run=(mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" tests/bin/Release/net48/Tests.dll)
+run=(mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" tests/bin/Release/net48/Tests.dll -noshadow)
 [ -n "${DISPLAY:-}" ] || run=(xvfb-run -a "${run[@]}")
 MONO_IOMAP=all "${run[@]}" | tee /tmp/pod-tests.log
 grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*' /tmp/pod-tests.log | tail -1 |

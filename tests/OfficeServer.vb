@@ -1,0 +1,72 @@
+Imports System.Threading
+
+''' <summary>
+''' The office servers' stand-in, started on a free port with a copy of its example data whose
+''' addresses point at that port.
+''' </summary>
+Public Class OfficeServer
+    Implements IDisposable
+
+    Public ReadOnly Url As String = "http://127.0.0.1:" & FreePort() & "/"
+    Public ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "office-" & Guid.NewGuid.ToString("N"))
+    Private m_pServer As Process
+
+    Public Sub New()
+        Dim strExample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "Server", "data")
+        Directory.CreateDirectory(Path.Combine(DataFolder, "files"))
+        File.WriteAllText(Path.Combine(DataFolder, "office.xml"), File.ReadAllText(Path.Combine(strExample, "office.xml")).Replace("http://127.0.0.1:8080/", Url))
+        m_pServer = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Server.exe") & """ " & New Uri(Url).Port & " """ & DataFolder & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        m_pServer.StandardOutput.ReadLine()
+    End Sub
+
+    ''' <summary>
+    ''' The calls the server recorded, oldest first, each as "Operation: its XML".
+    ''' </summary>
+    Public Function Received() As String()
+        Dim strFolder As String = Path.Combine(DataFolder, "received")
+        If Not Directory.Exists(strFolder) Then Return New String() {}
+        Return (From strFile In Directory.GetFiles(strFolder) Order By strFile
+                Select Path.GetFileNameWithoutExtension(strFile).Substring(5) & ": " & File.ReadAllText(strFile)).ToArray
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_pServer.Kill()
+        m_pServer.WaitForExit()
+    End Sub
+
+End Class
+
+Module FormHelpers
+
+    ''' <summary>
+    ''' Runs the form's messages until bUntil holds or 60 seconds pass.
+    ''' </summary>
+    Public Sub PumpUntil(ByVal bUntil As Func(Of Boolean))
+        Dim dtEnd As Date = Date.Now.AddSeconds(60)
+        While Not bUntil() AndAlso Date.Now < dtEnd
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Runs aWork while answering each message box with its default button; returns their texts.
+    ''' </summary>
+    Public Function AnswerMessageBoxes(ByVal aWork As Action) As List(Of String)
+        Dim lstTexts As New List(Of String)
+        Using tClose As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler tClose.Tick, Sub()
+                                        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
+                                            If frmOpen.GetType.Name = "MessageBoxForm" Then
+                                                lstTexts.Add(String.Join(" ", From ctl As Control In frmOpen.Controls Select ctl.Text) & frmOpen.Text)
+                                                frmOpen.Close()
+                                            End If
+                                        Next
+                                    End Sub
+            tClose.Start()
+            aWork()
+        End Using
+        Return lstTexts
+    End Function
+
+End Module
