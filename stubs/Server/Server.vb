@@ -127,7 +127,7 @@ Module Server
                     Throw New ApplicationException("Unknown operation " & strOperation & ".")
             End Select
         Catch ex As ApplicationException
-            Send(hlcContext, 500, Envelope(New XElement(s_nsSoap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message))), "text/xml; charset=utf-8")
+            Send(hlcContext, 500, Envelope(New XElement(s_nsSoap + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message), New XElement("detail"))), "text/xml; charset=utf-8")
             Return
         End Try
 
