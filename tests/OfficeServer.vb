@@ -32,6 +32,7 @@ Public Class OfficeServer
     Public Sub Dispose() Implements IDisposable.Dispose
         m_pServer.Kill()
         m_pServer.WaitForExit()
+        Directory.Delete(DataFolder, True)
     End Sub
 
 End Class
@@ -50,15 +51,18 @@ Module FormHelpers
     End Sub
 
     ''' <summary>
-    ''' Runs aWork while answering each message box with its default button; returns their texts.
+    ''' Runs aWork while a user answers the dialogs it opens: each message box with its default button,
+    ''' a sync once it may be closed. Returns the message boxes' texts.
     ''' </summary>
-    Public Function AnswerMessageBoxes(ByVal aWork As Action) As List(Of String)
+    Public Function AnswerDialogs(ByVal aWork As Action) As List(Of String)
         Dim lstTexts As New List(Of String)
         Using tClose As New Windows.Forms.Timer With {.Interval = 100}
             AddHandler tClose.Tick, Sub()
                                         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
                                             If frmOpen.GetType.Name = "MessageBoxForm" Then
-                                                lstTexts.Add(String.Join(" ", From ctl As Control In frmOpen.Controls Select ctl.Text) & frmOpen.Text)
+                                                lstTexts.Add(frmOpen.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmOpen) & frmOpen.Text)
+                                                frmOpen.Close()
+                                            ElseIf TypeOf frmOpen Is frmSync AndAlso CType(frmOpen, frmSync).butClose.Enabled Then
                                                 frmOpen.Close()
                                             End If
                                         Next
@@ -68,5 +72,21 @@ Module FormHelpers
         End Using
         Return lstTexts
     End Function
+
+    ''' <summary>
+    ''' Raises a control's protected event method as a key or the pen does, e.g. Raise(pad, "OnMouseDown", args).
+    ''' </summary>
+    Public Sub Raise(ByVal ctlControl As Control, ByVal strMethod As String, ByVal eaArgs As EventArgs)
+        ctlControl.GetType.GetMethod(strMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlControl, {eaArgs})
+    End Sub
+
+    ''' <summary>
+    ''' Types into the form as the scanner does: the barcode, then Enter.
+    ''' </summary>
+    Public Sub Scan(ByVal frmForm As Form, ByVal strBarcode As String)
+        For Each chKey As Char In strBarcode & ChrW(13)
+            Raise(frmForm, "OnKeyPress", New KeyPressEventArgs(chKey))
+        Next
+    End Sub
 
 End Module

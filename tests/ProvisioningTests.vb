@@ -4,7 +4,7 @@ Public Class ProvisioningTests
         Using frmProvisioning As New frmSettingsGpsProvisioning
             frmProvisioning.Show()
             frmProvisioning.txtProvisioningKey.Text = strKey
-            AnswerMessageBoxes(Sub() frmProvisioning.butProvision.PerformClick())
+            AnswerDialogs(Sub() frmProvisioning.butProvision.PerformClick())
             Return frmProvisioning.lblError.Text
         End Using
     End Function

@@ -16,12 +16,13 @@ Module TestHelpers
     End Function
 
     ''' <summary>
-    ''' Removes the database and its backup, then lets CheckDatabase make them anew.
+    ''' Removes the database, its backup and the photos, then lets CheckDatabase make them anew.
     ''' </summary>
     Public Sub NewDatabase()
         g_objSettings = New clsSettings
         File.Delete(modDatabase.DatabaseFile)
         File.Delete(modDatabase.BackupDatabaseFile)
+        If Directory.Exists(GetPhotoFolder()) Then Directory.Delete(GetPhotoFolder(), True)
         modDatabase.CheckDatabase()
     End Sub
 

@@ -83,7 +83,7 @@ Public Class RotatedLabel
         Using hbForeground As New System.Drawing.SolidBrush(Me.ForeColor)
 
             ' Draw new text
-            Using fNewFont As System.Drawing.Font = System.Drawing.Font.FromLogFont(lfFont)
+            Using fNewFont As System.Drawing.Font = FontFromLogFont(lfFont)
                 szExtent = e.Graphics.MeasureString(Me.Text, fNewFont)
                 ' The drawing point is where the rotated text starts, and the measured width runs
                 ' along the text, which is vertical for turns 1 and 3. For turn 1 the text runs
@@ -93,21 +93,21 @@ Public Class RotatedLabel
                     Case 0
                         Select Case m_haPropTextAlign
                             Case HorizontalAlignment.Left
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, 0, 0, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, 0, 0, tsString)
                             Case HorizontalAlignment.Center
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, CSng((Me.Width - szExtent.Width) / 2), 0, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, CSng((Me.Width - szExtent.Width) / 2), 0, tsString)
                             Case HorizontalAlignment.Right
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, CSng(Me.Width - szExtent.Width), 0, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, CSng(Me.Width - szExtent.Width), 0, tsString)
                         End Select
                         Exit Select
                     Case 1
                         Select Case m_haPropTextAlign
                             Case HorizontalAlignment.Left
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, 0, Me.Height, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, 0, Me.Height, tsString)
                             Case HorizontalAlignment.Center
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, 0, CSng((Me.Height + szExtent.Width) / 2), tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, 0, CSng((Me.Height + szExtent.Width) / 2), tsString)
                             Case HorizontalAlignment.Right
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, 0, szExtent.Width, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, 0, szExtent.Width, tsString)
                         End Select
                         Exit Select
                     Case 2
@@ -115,11 +115,11 @@ Public Class RotatedLabel
                             Case HorizontalAlignment.Left
                                 ' Upside-down text runs leftward from its point, so left alignment
                                 ' starts at the right edge.
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, Me.Width, Me.Height, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, Me.Width, Me.Height, tsString)
                             Case HorizontalAlignment.Center
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, CSng((Me.Width + szExtent.Width) / 2), Me.Height, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, CSng((Me.Width + szExtent.Width) / 2), Me.Height, tsString)
                             Case HorizontalAlignment.Right
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, szExtent.Width, Me.Height, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, szExtent.Width, Me.Height, tsString)
                         End Select
                         Exit Select
                     Case 3
@@ -127,13 +127,13 @@ Public Class RotatedLabel
                             Case HorizontalAlignment.Left
                                 ' For turn 3 the text runs downward from the right edge, so left
                                 ' alignment starts at the top.
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, Me.Width, 0, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, Me.Width, 0, tsString)
                                 Exit Select
                             Case HorizontalAlignment.Center
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, Me.Width, CSng((Me.Height - szExtent.Width) / 2), tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, Me.Width, CSng((Me.Height - szExtent.Width) / 2), tsString)
                                 Exit Select
                             Case HorizontalAlignment.Right
-                                e.Graphics.DrawString(Me.Text, fNewFont, hbForeground, Me.Width, Me.Height - szExtent.Width, tsString)
+                                DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, Me.Width, Me.Height - szExtent.Width, tsString)
                                 Exit Select
                         End Select
                         Exit Select

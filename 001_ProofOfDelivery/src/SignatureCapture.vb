@@ -44,6 +44,41 @@ Public Class SignatureCapture
         m_bBrush = New SolidBrush(Me.ForeColor)
     End Sub
 
+    Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
+        m_lstCurrentLine = New List(Of Point)
+        AddPenPoint(e.Location)
+    End Sub
+
+    Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
+        If e.Button = MouseButtons.Left Then AddPenPoint(e.Location)
+    End Sub
+
+    ''' <summary>
+    ''' Stores a point under the pen, drawing it at once. A point outside the control is not stored,
+    ''' and a new stroke begins when the pen comes back in. With Rotate the point is stored turned
+    ''' 180 degrees about the centre, as OnPaint turns it back.
+    ''' </summary>
+    Private Sub AddPenPoint(ByVal pPen As Point)
+        Dim blnInPanel As Boolean = ClientRectangle.Contains(pPen)
+
+        If blnInPanel Then
+            If m_blnLastPointInPanel Then
+                m_gGraphics.DrawLine(m_pPen, m_pLastPoint, pPen)
+            ElseIf m_lstCurrentLine.Count > 0 Then
+                m_lstLines.Add(m_lstCurrentLine)
+                m_lstCurrentLine = New List(Of Point)
+            End If
+            If m_blnPropRotate Then
+                m_lstCurrentLine.Add(New Point(ClientSize.Width - pPen.X, ClientSize.Height - pPen.Y))
+            Else
+                m_lstCurrentLine.Add(pPen)
+            End If
+            m_pLastPoint = pPen
+        End If
+
+        m_blnLastPointInPanel = blnInPanel
+    End Sub
+
     Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
         ' Empty strokes are never stored, so every list in m_lstLines has at least one point,
         ' which OnPaint relies on when it reads index 0.
@@ -79,7 +114,7 @@ Public Class SignatureCapture
         fntFont.Height = CInt(-Font.Size * (e.Graphics.DpiY / 72))
 
         '****** Start of resource cleanup area
-        Using fntTextFont As Font = Font.FromLogFont(fntFont)
+        Using fntTextFont As Font = FontFromLogFont(fntFont)
 
             e.Graphics.Clear(BackColor)
 
@@ -100,10 +135,10 @@ Public Class SignatureCapture
                             ' Upside-down text runs leftwards and hangs above its origin, so the
                             ' origin sits at the right end and below the line. This centres the
                             ' text just under the mirrored guide at H/4.
-                            e.Graphics.DrawString(SIGN_HERE_TEXT, fntTextFont, brText, (ClientSize.Width + sizeText.Width) / 2, CSng(ClientSize.Height / 4 + sizeText.Height), sfFormat)
+                            DrawLogFontString(e.Graphics, fntFont, SIGN_HERE_TEXT, fntTextFont, brText, (ClientSize.Width + sizeText.Width) / 2, CSng(ClientSize.Height / 4 + sizeText.Height), sfFormat)
                             e.Graphics.DrawLine(penText, 10, CInt(ClientSize.Height / 4), ClientSize.Width - 10, CInt(ClientSize.Height / 4))
                         Else
-                            e.Graphics.DrawString(SIGN_HERE_TEXT, fntTextFont, brText, (ClientSize.Width - sizeText.Width) / 2, CSng(ClientSize.Height / 4 * 3 - sizeText.Height), sfFormat)
+                            DrawLogFontString(e.Graphics, fntFont, SIGN_HERE_TEXT, fntTextFont, brText, (ClientSize.Width - sizeText.Width) / 2, CSng(ClientSize.Height / 4 * 3 - sizeText.Height), sfFormat)
                             e.Graphics.DrawLine(penText, 10, CInt(ClientSize.Height / 4 * 3), ClientSize.Width - 10, CInt(ClientSize.Height / 4 * 3))
                         End If
                     End Using

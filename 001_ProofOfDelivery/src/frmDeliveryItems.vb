@@ -103,11 +103,11 @@ Public Class frmDeliveryItems
         butDeleteItem.Enabled = (dgItems.CurrentRowIndex >= 0)
     End Sub
 
-    Private Sub dgDeliveries_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgDeliveries_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgItems.Click
         butDeleteItem.Enabled = (dgItems.CurrentRowIndex >= 0)
     End Sub
 
-    Private Sub dgDeliveries_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgDeliveries_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgItems.CurrentCellChanged
         butDeleteItem.Enabled = (dgItems.CurrentRowIndex >= 0)
     End Sub
 

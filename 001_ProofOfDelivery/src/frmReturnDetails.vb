@@ -92,7 +92,7 @@ Public Class frmReturnDetails
 
     End Sub
 
-    Private Sub cmbTemplate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbTemplate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTemplate.SelectedIndexChanged
 
         If Me.cmbTemplate.Text.Length > 0 Then
             Me.txtNotes.Text = Me.cmbTemplate.Text

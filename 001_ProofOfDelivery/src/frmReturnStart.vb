@@ -53,6 +53,10 @@ Public Class frmReturnStart
     End Sub
 
     Private Sub PopulateSources()
+        For Each objSource As clsSettings.SyncSource In g_objSettings.SyncSources
+            cmbSource.Items.Add(objSource.Name)
+        Next
+        If cmbSource.Items.Count > 0 Then cmbSource.SelectedIndex = 0
 
     End Sub
 

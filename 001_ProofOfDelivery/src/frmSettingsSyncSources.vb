@@ -122,11 +122,11 @@ Public Class frmSettingsSyncSources
     ''' <summary>
     ''' Shows the soft input panel only while a text box has focus.
     ''' </summary>
-    Private Sub Textbox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Textbox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtName.GotFocus, txtPrefix.GotFocus, txtAddress.GotFocus
         ipInput.Enabled = True
     End Sub
 
-    Private Sub Textbox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Textbox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtName.LostFocus, txtPrefix.LostFocus, txtAddress.LostFocus
         ipInput.Enabled = False
     End Sub
 

@@ -363,13 +363,18 @@ Friend Module modDatabase
         Dim paramItem As SqlCeParameter
 
         ' Each parameter name must start with '@', and the rest is used as a bracketed column
-        ' name. Example: "@VehicleID" gives "[VehicleID] = @VehicleID", and two parameters are
-        ' joined with AND. An empty list returns "", which leaves the query unfiltered.
+        ' name. Example: "@VehicleID" gives "[VehicleID] = @VehicleID", and a DBNull value gives
+        ' "[VehicleID] IS NULL", since nothing equals NULL. Two parameters are joined with AND. An
+        ' empty list returns "", which leaves the query unfiltered.
         For Each paramItem In aspParams
             If paramItem.ParameterName.StartsWith("@") = False Then
                 Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & paramItem.ParameterName)
             End If
-            lstConditions.Add("[" & paramItem.ParameterName.Substring(1) & "] = " & paramItem.ParameterName)
+            If paramItem.Value Is DBNull.Value Then
+                lstConditions.Add("[" & paramItem.ParameterName.Substring(1) & "] IS NULL")
+            Else
+                lstConditions.Add("[" & paramItem.ParameterName.Substring(1) & "] = " & paramItem.ParameterName)
+            End If
         Next
 
         If lstConditions.Count > 0 Then

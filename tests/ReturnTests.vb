@@ -1,0 +1,42 @@
+Public Class ReturnTests
+
+    <Fact>
+    Public Sub TheDetailsScreen_PutsATemplateInTheNotes_AndRefusesAnInvalidCount()
+        NewDatabase()
+        clsDbReturnTemplate.Insert(1, "Damaged in transit")
+
+        Using frmDetails As New frmReturnDetails With {.ReturnRecord = New clsDbReturns.ReturnRecord(1, 1, "AA103", "Bay Market")}
+            frmDetails.Show()
+            frmDetails.cmbTemplate.SelectedIndex = 1
+            Assert.Equal("Damaged in transit", frmDetails.txtNotes.Text)
+            Assert.Equal(0, frmDetails.cmbTemplate.SelectedIndex)
+
+            frmDetails.txtReturnedCartonCount.Text = "two"
+            Assert.Equal({"Please enter a valid carton count.Return"}, AnswerDialogs(Sub() frmDetails.butNext.PerformClick()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Done_StoresTheReturn_AndUploadsItWithItsPhotos()
+        Using objServer As New OfficeServer
+            NewDatabase()
+            g_objSettings.SyncAddress = objServer.Url
+            File.WriteAllBytes(Path.Combine(GetPhotoFolder(), GetPhotoFileName("BM7")), New Byte() {7})
+            Dim rrReturn As New clsDbReturns.ReturnRecord(1, 1, "BM7", "Bay Market") With {.ReturnedCartonCount = 2, .Notes = "Damaged in transit"}
+            rrReturn.PhotoIDs.Add(clsDbPicture.Insert(1, 1, Nothing, Nothing, "Bay Market", "BM7", Date.Now, "BM7_1.jpg"))
+
+            Using frmPhotos As New frmReturnPhotos With {.ReturnRecord = rrReturn}
+                frmPhotos.Show()
+                AnswerDialogs(Sub() frmPhotos.butDone.PerformClick())
+            End Using
+
+            Dim strUpload As String = Assert.Single(objServer.Received())
+            Assert.StartsWith("UploadReturn:", strUpload)
+            Assert.Contains("Damaged in transit", strUpload)
+            Assert.Equal({7}, File.ReadAllBytes(Path.Combine(objServer.DataFolder, "received", "photos", "BM7_1.jpg")))
+            Assert.Empty(clsDbReturns.SelectDataTable().Rows)
+            Assert.Empty(clsDbPicture.SelectDataTable().Rows)
+        End Using
+    End Sub
+
+End Class
