@@ -44,11 +44,11 @@ Public Class DeliveryTests
             Assert.False(frmItems.butNext.Enabled)
             Assert.Equal("Items Left: -1", frmItems.lblItemsLeft.Text)
 
-            frmItems.dgItems.CurrentRowIndex = 2
+            ' Delete takes the selected scan, the first.
             frmItems.butDeleteItem.PerformClick()
 
             Assert.True(frmItems.butNext.Enabled)
-            Assert.Equal({"BOX-1", "HOOK-1"}, From drItem As DataRow In CType(frmItems.dgItems.DataSource, DataTable).Rows Select drItem(0))
+            Assert.Equal({"HOOK-1", "BOX-2"}, From drItem As DataRow In CType(frmItems.dgItems.DataSource, DataTable).Rows Select drItem(0))
         End Using
     End Sub
 

@@ -81,12 +81,15 @@ Module FormHelpers
     End Sub
 
     ''' <summary>
-    ''' Types into the form as the scanner does: the barcode, then Enter.
+    ''' Types into the form as the scanner does: the barcode's keys, then Enter, each seen by the
+    ''' form's scanner as the message loop hands it on.
     ''' </summary>
     Public Sub Scan(ByVal frmForm As Form, ByVal strBarcode As String)
-        For Each chKey As Char In strBarcode & ChrW(13)
-            Raise(frmForm, "OnKeyPress", New KeyPressEventArgs(chKey))
+        Dim mfScanner As IMessageFilter = frmForm.GetType.GetProperty("m_sScanner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmForm)
+        For Each chKey As Char In strBarcode
+            mfScanner.PreFilterMessage(Message.Create(frmForm.Handle, &H102, New IntPtr(AscW(chKey)), IntPtr.Zero))
         Next
+        mfScanner.PreFilterMessage(Message.Create(frmForm.Handle, &H100, New IntPtr(Keys.Return), IntPtr.Zero))
     End Sub
 
 End Module

@@ -1,9 +1,13 @@
 ''' <summary>
 ''' The handheld's barcode scanner, a keyboard wedge: it types the barcode and then Enter into the
-''' foreground form. The form's keys are watched, not handled, so its controls still get them.
+''' foreground form. The keys sent to the form's windows are watched before they are dispatched, not
+''' handled, so its controls still get them, and a grid that keeps Enter to itself does not hide it.
 ''' </summary>
 Public Class clsScanner
-    Implements IDisposable
+    Implements IDisposable, IMessageFilter
+
+    Private Const WM_KEYDOWN As Integer = &H100
+    Private Const WM_CHAR As Integer = &H102
 
     Public Class ScannerEventArgs
         Inherits EventArgs
@@ -31,23 +35,28 @@ Public Class clsScanner
 
     Public Sub New(ByVal frmForm As Form)
         m_frmForm = frmForm
-        m_frmForm.KeyPreview = True
-        AddHandler m_frmForm.KeyPress, AddressOf Form_KeyPress
+        Application.AddMessageFilter(Me)
     End Sub
 
-    Private Sub Form_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
-        If e.KeyChar = ChrW(13) Then
-            Dim strBarcode As String = m_sbBarcode.ToString
-            m_sbBarcode.Length = 0
-            RaiseEvent Scan(Me, New ScannerEventArgs(strBarcode))
-        ElseIf Not Char.IsControl(e.KeyChar) Then
-            m_sbBarcode.Append(e.KeyChar)
+    Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        Dim ctlTarget As Control = Control.FromChildHandle(m.HWnd)
+
+        If ctlTarget IsNot Nothing AndAlso ctlTarget.FindForm() Is m_frmForm Then
+            If m.Msg = WM_KEYDOWN AndAlso m.WParam.ToInt32() = Keys.Return Then
+                Dim strBarcode As String = m_sbBarcode.ToString
+                m_sbBarcode.Length = 0
+                RaiseEvent Scan(Me, New ScannerEventArgs(strBarcode))
+            ElseIf m.Msg = WM_CHAR AndAlso Not Char.IsControl(ChrW(m.WParam.ToInt32())) Then
+                m_sbBarcode.Append(ChrW(m.WParam.ToInt32()))
+            End If
         End If
-    End Sub
+
+        Return False
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_frmForm IsNot Nothing Then
-            RemoveHandler m_frmForm.KeyPress, AddressOf Form_KeyPress
+            Application.RemoveMessageFilter(Me)
             m_frmForm = Nothing
         End If
     End Sub

@@ -88,6 +88,7 @@ Partial Class frmDeliveryItems
         Me.dgItems.ColumnHeadersVisible = False
         Me.dgItems.Location = New System.Drawing.Point(3, 63)
         Me.dgItems.Name = "dgItems"
+        Me.dgItems.ReadOnly = True
         Me.dgItems.RowHeadersVisible = False
         Me.dgItems.Size = New System.Drawing.Size(234, 135)
         Me.dgItems.TabIndex = 58

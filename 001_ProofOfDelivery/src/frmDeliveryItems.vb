@@ -39,6 +39,8 @@ Public Class frmDeliveryItems
         ' and column mapping names, or the grid shows the rows without that style.
         m_dtTable = New DataTable("Items")
         m_dtTable.Columns.Add("ItemIdentifier", GetType(String))
+        ' As on the device, the grid adds no rows of its own: only scans do.
+        m_dtTable.DefaultView.AllowNew = False
 
         Populate()
     End Sub
