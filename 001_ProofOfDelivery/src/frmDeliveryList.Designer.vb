@@ -129,6 +129,7 @@ Partial Class frmDeliveryList
         Me.dgDeliveries.ColumnHeadersVisible = False
         Me.dgDeliveries.Location = New System.Drawing.Point(3, 138)
         Me.dgDeliveries.Name = "dgDeliveries"
+        Me.dgDeliveries.ReadOnly = True
         Me.dgDeliveries.RowHeadersVisible = False
         Me.dgDeliveries.Size = New System.Drawing.Size(234, 128)
         Me.dgDeliveries.TabIndex = 16

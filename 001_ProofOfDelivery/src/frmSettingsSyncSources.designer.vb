@@ -94,6 +94,7 @@ Partial Class frmSettingsSyncSources
         Me.dgSyncSources.BackgroundColor = System.Drawing.Color.White
         Me.dgSyncSources.Location = New System.Drawing.Point(3, 43)
         Me.dgSyncSources.Name = "dgSyncSources"
+        Me.dgSyncSources.ReadOnly = True
         Me.dgSyncSources.RowHeadersVisible = False
         Me.dgSyncSources.Size = New System.Drawing.Size(234, 60)
         Me.dgSyncSources.TabIndex = 0

@@ -171,6 +171,7 @@ Public Class frmSettingsSyncSources
         Next
 
         'Set source
+        m_dtSyncSources.DefaultView.AllowNew = False
         dgSyncSources.DataSource = m_dtSyncSources
 
         If dgSyncSources.CurrentRowIndex >= 0 Then
