@@ -81,15 +81,42 @@ Module FormHelpers
     End Sub
 
     ''' <summary>
-    ''' Types into the form as the scanner does: the barcode's keys, then Enter, each seen by the
-    ''' form's scanner as the message loop hands it on.
+    ''' Types into the form as the keyboard does: each key's messages are posted to the focused
+    ''' control, for the message loop, its filters and the form's key handling. Keys.F12 and
+    ''' Keys.Return are keys, a string is typed as its characters, and an Action runs when the loop
+    ''' reaches it, before the keys after it are posted.
+    ''' </summary>
+    Public Sub Type(ByVal frmForm As Form, ByVal ParamArray aKeys As Object())
+        Dim miPost As Reflection.MethodInfo = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethods(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).First(Function(mi) mi.Name = "PostMessage" AndAlso mi.GetParameters.Length = 4)
+        Dim Post = Sub(intMsg As Integer, intParam As Integer) miPost.Invoke(Nothing, {frmForm.ActiveControl.Handle, [Enum].ToObject(miPost.GetParameters(1).ParameterType, intMsg), New IntPtr(intParam), IntPtr.Zero})
+        For intKey As Integer = 0 To aKeys.Length - 1
+            Dim objKey As Object = aKeys(intKey)
+            If TypeOf objKey Is Action Then
+                Dim aRest As Object() = aKeys.Skip(intKey + 1).ToArray
+                frmForm.BeginInvoke(Sub()
+                                        CType(objKey, Action)()
+                                        Type(frmForm, aRest)
+                                    End Sub)
+                Return
+            ElseIf TypeOf objKey Is Keys Then
+                Post(&H100, CInt(objKey))
+                If CType(objKey, Keys) = Keys.Return Then Post(&H102, 13)
+                Post(&H101, CInt(objKey))
+            Else
+                For Each chKey As Char In CStr(objKey)
+                    Post(&H102, AscW(chKey))
+                Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Scans a barcode into a form shown with Show: the wedge scanner's prefix key, the barcode and
+    ''' Enter, handled before it returns.
     ''' </summary>
     Public Sub Scan(ByVal frmForm As Form, ByVal strBarcode As String)
-        Dim mfScanner As IMessageFilter = frmForm.GetType.GetProperty("m_sScanner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmForm)
-        For Each chKey As Char In strBarcode
-            mfScanner.PreFilterMessage(Message.Create(frmForm.Handle, &H102, New IntPtr(AscW(chKey)), IntPtr.Zero))
-        Next
-        mfScanner.PreFilterMessage(Message.Create(frmForm.Handle, &H100, New IntPtr(Keys.Return), IntPtr.Zero))
+        Type(frmForm, Keys.F12, strBarcode, Keys.Return)
+        Application.DoEvents()
     End Sub
 
 End Module

@@ -1,6 +1,23 @@
 Public Class ReturnTests
 
     <Fact>
+    Public Sub TheScanner_TakesOnlyPrefixedKeys_AndKeepsThemFromTheForm()
+        NewDatabase()
+        Dim lstSeen As New List(Of String)
+
+        Using frmStart As New frmReturnStart
+            Dim Seen As Action = Sub() lstSeen.Add(frmStart.txtInvoiceNo.Text & "|" & frmStart.txtCompany.Text & "|" & frmStart.DialogResult.ToString)
+            AddHandler frmStart.Shown, Sub() Type(frmStart, CType(Sub() frmStart.txtCompany.Focus(), Action), "Hill Cafe", Keys.Return, Seen,
+                                                  Keys.F12, "AA102", Keys.Return, Seen,
+                                                  CType(Sub() frmStart.butCancel.Focus(), Action), Keys.F12, "AA103", Keys.Return, Seen,
+                                                  Keys.Return)
+
+            Assert.Equal(DialogResult.Cancel, frmStart.ShowDialog())
+        End Using
+        Assert.Equal({"|Hill Cafe|None", "AA102|Hill Cafe|None", "AA103|Hill Cafe|None"}, lstSeen)
+    End Sub
+
+    <Fact>
     Public Sub TheDetailsScreen_PutsATemplateInTheNotes_AndRefusesAnInvalidCount()
         NewDatabase()
         clsDbReturnTemplate.Insert(1, "Damaged in transit")
