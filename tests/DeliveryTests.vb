@@ -30,7 +30,7 @@ Public Class DeliveryTests
     End Sub
 
     <Fact>
-    Public Sub ItemsScreen_EnablesNextAtTheRightCountOnly()
+    Public Sub ItemsScreen_EnablesNextAtTheRightCountOnly_AndDeletesTheTappedScan()
         g_objSettings = New clsSettings
         Dim derEvent As New clsDbDeliveryEvent.DeliveryEventRecord("AA", 101, 1) With {.DeliveredCartonCount = 1, .DeliveredHookCount = 1}
 
@@ -44,11 +44,16 @@ Public Class DeliveryTests
             Assert.False(frmItems.butNext.Enabled)
             Assert.Equal("Items Left: -1", frmItems.lblItemsLeft.Text)
 
-            ' Delete takes the selected scan, the first.
+            ' A tap on a row selects it, Delete takes it, and the list still takes taps after.
+            Dim Tap = Sub(intRow As Integer) Raise(frmItems.dgItems, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, frmItems.dgItems.GetCellBounds(intRow, 0).Y + 2, 0))
+            Tap(2)
             frmItems.butDeleteItem.PerformClick()
 
             Assert.True(frmItems.butNext.Enabled)
-            Assert.Equal({"HOOK-1", "BOX-2"}, From drItem As DataRow In CType(frmItems.dgItems.DataSource, DataTable).Rows Select drItem(0))
+            Assert.Equal({"BOX-1", "HOOK-1"}, From drItem As DataRow In CType(frmItems.dgItems.DataSource, DataTable).Rows Select drItem(0))
+            frmItems.dgItems.Focus()
+            Tap(0)
+            Assert.Equal(0, frmItems.dgItems.CurrentRowIndex)
         End Using
     End Sub
 

@@ -86,6 +86,7 @@ Partial Class frmDeliveryItems
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.dgItems.BackgroundColor = System.Drawing.SystemColors.Window
         Me.dgItems.ColumnHeadersVisible = False
+        Me.dgItems.CaptionVisible = False
         Me.dgItems.Location = New System.Drawing.Point(3, 63)
         Me.dgItems.Name = "dgItems"
         Me.dgItems.ReadOnly = True
@@ -98,6 +99,7 @@ Partial Class frmDeliveryItems
         '
         Me.DataGridTableStyle1.GridColumnStyles.Add(Me.ItemIdentifier)
         Me.DataGridTableStyle1.MappingName = "Items"
+        Me.DataGridTableStyle1.RowHeadersVisible = False
         '
         'ItemIdentifier
         '

@@ -86,6 +86,7 @@ Public Class frmDeliveryItems
 #Region "Control Code"
     Private Sub m_sScanner_Scan(ByVal sender As Object, ByVal e As clsScanner.ScannerEventArgs) Handles m_sScanner.Scan
         m_dtTable.Rows.Add(New Object() {e.Barcode})
+        ShowInGrid(dgItems, m_dtTable)
         ' Arithmetic runs before the & concatenation. For example, 3 cartons plus 2 hooks with 4
         ' scans shows "Items Left: 1". Extra scans make the figure negative.
         lblItemsLeft.Text = "Items Left: " & m_derDeliveryEvent.DeliveredCartonCount + m_derDeliveryEvent.DeliveredHookCount - m_dtTable.Rows.Count
@@ -99,7 +100,7 @@ Public Class frmDeliveryItems
         For Each strItem As String In m_derDeliveryEvent.DeliveredItems
             m_dtTable.Rows.Add(New Object() {strItem})
         Next
-        dgItems.DataSource = m_dtTable
+        ShowInGrid(dgItems, m_dtTable)
         lblItemsLeft.Text = "Items Left: " & m_derDeliveryEvent.DeliveredCartonCount + m_derDeliveryEvent.DeliveredHookCount - m_dtTable.Rows.Count
         butNext.Enabled = ((m_derDeliveryEvent.DeliveredCartonCount + m_derDeliveryEvent.DeliveredHookCount - m_dtTable.Rows.Count) = 0)
         butDeleteItem.Enabled = (dgItems.CurrentRowIndex >= 0)
@@ -117,6 +118,7 @@ Public Class frmDeliveryItems
         If dgItems.CurrentRowIndex >= 0 Then
 
             m_dtTable.Rows.RemoveAt(dgItems.CurrentRowIndex)
+            ShowInGrid(dgItems, m_dtTable)
 
             lblItemsLeft.Text = "Items Left: " & m_derDeliveryEvent.DeliveredCartonCount + m_derDeliveryEvent.DeliveredHookCount - m_dtTable.Rows.Count
             butNext.Enabled = ((m_derDeliveryEvent.DeliveredCartonCount + m_derDeliveryEvent.DeliveredHookCount - m_dtTable.Rows.Count) = 0)

@@ -127,6 +127,7 @@ Partial Class frmDeliveryList
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.dgDeliveries.BackgroundColor = System.Drawing.SystemColors.Window
         Me.dgDeliveries.ColumnHeadersVisible = False
+        Me.dgDeliveries.CaptionVisible = False
         Me.dgDeliveries.Location = New System.Drawing.Point(3, 138)
         Me.dgDeliveries.Name = "dgDeliveries"
         Me.dgDeliveries.ReadOnly = True
@@ -140,6 +141,7 @@ Partial Class frmDeliveryList
         Me.DataGridTableStyle1.GridColumnStyles.Add(Me.DataGridTextBoxColumn2)
         Me.DataGridTableStyle1.GridColumnStyles.Add(Me.DataGridTextBoxColumn1)
         Me.DataGridTableStyle1.MappingName = "Order"
+        Me.DataGridTableStyle1.RowHeadersVisible = False
         '
         'DataGridTextBoxColumn1
         '

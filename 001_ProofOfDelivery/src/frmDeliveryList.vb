@@ -62,7 +62,7 @@ Public Class frmDeliveryList
         ' The Supplementary choice is what is sent as @OrderComplete.
         m_dtOrders = clsDbOrder.SelectDataTableByDate(dtpDate.Value, SQLCECreateParameter("@OrderComplete", rbSupplementary.Checked), SQLCECreateParameter("@VehicleID", g_intVehicleID))
         m_dtOrders.DefaultView.AllowNew = False
-        dgDeliveries.DataSource = m_dtOrders
+        ShowInGrid(dgDeliveries, m_dtOrders)
 
     End Sub
 

@@ -92,6 +92,7 @@ Partial Class frmSettingsSyncSources
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.dgSyncSources.BackgroundColor = System.Drawing.Color.White
+        Me.dgSyncSources.CaptionVisible = False
         Me.dgSyncSources.Location = New System.Drawing.Point(3, 43)
         Me.dgSyncSources.Name = "dgSyncSources"
         Me.dgSyncSources.ReadOnly = True
@@ -107,6 +108,7 @@ Partial Class frmSettingsSyncSources
         Me.SyncSources.GridColumnStyles.Add(Me.dgcAddress)
         Me.SyncSources.GridColumnStyles.Add(Me.dgcEnabled)
         Me.SyncSources.MappingName = "SyncSources"
+        Me.SyncSources.RowHeadersVisible = False
         '
         'dgcName
         '

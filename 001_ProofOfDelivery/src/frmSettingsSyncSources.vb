@@ -64,6 +64,7 @@ Public Class frmSettingsSyncSources
 
         'Delete it from the dataset
         m_dtSyncSources.Rows.Remove(m_drActiveRow)
+        ShowInGrid(dgSyncSources, m_dtSyncSources)
 
     End Sub
 
@@ -87,6 +88,7 @@ Public Class frmSettingsSyncSources
         m_drActiveRow("Address") = ""
         m_drActiveRow("Enabled") = "Y"
         m_dtSyncSources.Rows.Add(m_drActiveRow)
+        ShowInGrid(dgSyncSources, m_dtSyncSources)
 
         'Set the current row to the one just added
         dgSyncSources.CurrentRowIndex = m_dtSyncSources.Rows.Count - 1
@@ -172,7 +174,7 @@ Public Class frmSettingsSyncSources
 
         'Set source
         m_dtSyncSources.DefaultView.AllowNew = False
-        dgSyncSources.DataSource = m_dtSyncSources
+        ShowInGrid(dgSyncSources, m_dtSyncSources)
 
         If dgSyncSources.CurrentRowIndex >= 0 Then
 
@@ -233,6 +235,8 @@ Public Class frmSettingsSyncSources
         m_drActiveRow("Prefix") = txtPrefix.Text
         m_drActiveRow("Address") = txtAddress.Text
         m_drActiveRow("Enabled") = IIf(chkEnabled.Checked, "Y", "N")
+        ' Under Mono the grid is not told of a row's new values, so it is redrawn.
+        dgSyncSources.Invalidate()
 
         'Enable and disable
         txtName.Enabled = True

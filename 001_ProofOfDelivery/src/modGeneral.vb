@@ -91,4 +91,23 @@ Module modGeneral
         End Using
     End Function
 
+    ''' <summary>
+    ''' Shows a table in a grid as the device's grid does, after the table's rows change. Mono's grid
+    ''' has row 0 current on an empty table, stops following the current row for good once an empty
+    ''' table it shows gets a row, fails on a tap with no rows, and after a delete keeps a current row
+    ''' past the end, which it can no longer move from, and leaves rows scrolled out of view with no
+    ''' scroll bar to reach them. So the grid shows the table only while it has rows (an empty grid
+    ''' has no current row, -1, and takes no taps), and after a change it shows the table anew, from
+    ''' the top, on the current row or the last.
+    ''' </summary>
+    Public Sub ShowInGrid(ByVal dgGrid As DataGrid, ByVal dtTable As DataTable)
+        Dim intRow As Integer = Math.Min(dgGrid.CurrentRowIndex, dtTable.Rows.Count - 1)
+        Dim blnShown As Boolean = dgGrid.DataSource Is dtTable
+
+        dgGrid.DataSource = Nothing
+        If dtTable.Rows.Count > 0 Then dgGrid.DataSource = dtTable
+        If blnShown AndAlso intRow > 0 Then dgGrid.CurrentRowIndex = intRow
+        dgGrid.Enabled = dtTable.Rows.Count > 0
+    End Sub
+
 End Module
