@@ -48,6 +48,23 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Public Sub WithEverySourceDisabled_TheSyncEnds_AndEachSourceSendsItsReturns()
+        Using objServer As New OfficeServer
+            SetUpDevice(objServer)
+            g_objSettings.SyncSources(0).Enabled = False
+            Dim intReturnID As Integer = clsDbReturns.Insert(New clsDbReturns.ReturnRecord(1, 1, "AA102", "Hill Cafe") With {.ReturnedCartonCount = 1, .Notes = "Torn"})
+            File.WriteAllBytes(Path.Combine(GetPhotoFolder(), GetPhotoFileName("AA102")), New Byte() {5})
+            clsDbPicture.Insert(1, 1, Nothing, intReturnID, "Hill Cafe", "AA102", Date.Now, "AA102_1.jpg")
+
+            Assert.Equal("Master - Complete", RunSync().Last)
+
+            Assert.StartsWith("UploadReturn:", Assert.Single(objServer.Received()))
+            Assert.Equal({5}, File.ReadAllBytes(Path.Combine(objServer.DataFolder, "received", "photos", "AA102_1.jpg")))
+            Assert.Empty(clsDbReturns.SelectDataTable().Rows)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ASourceThatDoesNotAnswer_FailsItsTasks_AndTheSyncStillEnds()
         Using objServer As New OfficeServer
             SetUpDevice(objServer)

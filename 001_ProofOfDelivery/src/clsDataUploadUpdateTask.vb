@@ -3,8 +3,8 @@ Imports System.IO
 
 ''' <summary>
 ''' Uploads the deliveries made for one sync source, those whose Source is its prefix, with their
-''' photos and scanned items. A delivery is marked uploaded, and its photos removed, only after the
-''' server has taken it.
+''' photos and scanned items, and when asked its returns. A delivery is marked uploaded, and its photos
+''' removed, only after the server has taken it.
 ''' </summary>
 Public Class clsDataUploadUpdateTask
     Inherits clsUpdateTask
@@ -12,6 +12,11 @@ Public Class clsDataUploadUpdateTask
     Private m_strPrefix As String
     Private m_strName As String
     Private m_strAddress As String
+
+    ''' <summary>
+    ''' Also sends the returns grouped under this source's prefix, which no other task sends.
+    ''' </summary>
+    Public Property UploadReturns As Boolean
 
     Public Sub New(ByVal strPrefix As String, ByVal strName As String, ByVal strAddress As String)
         MyBase.New(strName)
@@ -58,6 +63,11 @@ Public Class clsDataUploadUpdateTask
                 End Using
                 scConnection.Close()
             End Using
+
+            If UploadReturns Then
+                UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Uploading returns")
+                clsMasterDataUpdateTask.SendReturns(objSource)
+            End If
         End Using
 
         UpdateStatus(ProofOfDelivery.UpdateStatus.Complete, "Complete")

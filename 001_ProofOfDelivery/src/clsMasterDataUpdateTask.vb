@@ -102,38 +102,11 @@ Public Class clsMasterDataUpdateTask
             objSource.TimeclockUpdating(DateTime.UtcNow, dtServerTime)
 
             ' Only returns whose invoice number matches this source's prefix are sent here.
-            ' Returns for other prefixes stay in the database for their own source's run.
+            ' Returns for other prefixes stay in the database for their own source's upload task
+            ' (clsDataUploadUpdateTask), which sends them through SendReturns too.
             If m_blnUploadReturns Then
                 UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Uploading returns")
-                Using scConnection As SqlCeConnection = SQLCEConnect()
-                    Dim dctReturns As Dictionary(Of String, DataTable) = ExportReturns(scConnection)
-                    If dctReturns.ContainsKey(objSource.Prefix) Then
-                        Using dtReturns As DataTable = dctReturns.Item(objSource.Prefix)
-                            For Each drReturn As DataRow In dtReturns.Rows
-                                Using dtPhotos As DataTable = ExportPhotos(scConnection, SQLCECreateParameter("@ReturnID", SqlDbType.Int, CInt(drReturn("ReturnID"))))
-                                    ' The local return row and its photos are deleted only after
-                                    ' this call returns. If the upload throws, the return stays
-                                    ' and is sent again on a later run.
-                                    objSource.SyncService.UploadReturn(objSource.Key, DataRowToArray(drReturn, dtReturns), dtPhotos)
-                                    clsDbReturns.Delete(scConnection, CInt(drReturn("ReturnID")))
-                                    For Each drPhoto As DataRow In dtPhotos.Rows
-                                        clsDbPicture.Delete(scConnection, CInt(drPhoto.Item("PictureID")))
-                                        ' A file that cannot be deleted is ignored so the
-                                        ' remaining photos are still processed. Its picture row is
-                                        ' already gone, so the file is left behind.
-                                        Try
-                                            File.Delete(Path.Combine(GetPhotoFolder, CStr(drPhoto.Item("FileName"))))
-                                        Catch ex As Exception
-
-                                        End Try
-
-                                    Next
-                                End Using
-                            Next
-                        End Using
-                    End If
-                    scConnection.Close()
-                End Using
+                SendReturns(objSource)
             End If
 
             If m_blnUploadPhotos Then
@@ -198,6 +171,42 @@ Public Class clsMasterDataUpdateTask
     End Sub
 
     ''' <summary>
+    ''' Sends the returns grouped under the source's prefix, each with its photos, and deletes them
+    ''' from the device once the server has taken them.
+    ''' </summary>
+    Friend Shared Sub SendReturns(ByVal objSource As clsUpdateSource)
+        Using scConnection As SqlCeConnection = SQLCEConnect()
+            Dim dctReturns As Dictionary(Of String, DataTable) = ExportReturns(scConnection)
+            If dctReturns.ContainsKey(objSource.Prefix) Then
+                Using dtReturns As DataTable = dctReturns.Item(objSource.Prefix)
+                    For Each drReturn As DataRow In dtReturns.Rows
+                        Using dtPhotos As DataTable = ExportPhotos(scConnection, SQLCECreateParameter("@ReturnID", SqlDbType.Int, CInt(drReturn("ReturnID"))))
+                            ' The local return row and its photos are deleted only after
+                            ' this call returns. If the upload throws, the return stays
+                            ' and is sent again on a later run.
+                            objSource.SyncService.UploadReturn(objSource.Key, DataRowToArray(drReturn, dtReturns), dtPhotos)
+                            clsDbReturns.Delete(scConnection, CInt(drReturn("ReturnID")))
+                            For Each drPhoto As DataRow In dtPhotos.Rows
+                                clsDbPicture.Delete(scConnection, CInt(drPhoto.Item("PictureID")))
+                                ' A file that cannot be deleted is ignored so the
+                                ' remaining photos are still processed. Its picture row is
+                                ' already gone, so the file is left behind.
+                                Try
+                                    File.Delete(Path.Combine(GetPhotoFolder, CStr(drPhoto.Item("FileName"))))
+                                Catch ex As Exception
+
+                                End Try
+
+                            Next
+                        End Using
+                    Next
+                End Using
+            End If
+            scConnection.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The length goes through CInt, so a file over Integer.MaxValue bytes throws. A zero-length
     ''' file gives an empty array, because bteImage(-1) has no elements.
     ''' </summary>
@@ -216,7 +225,7 @@ Public Class clsMasterDataUpdateTask
     ''' Groups returns not yet uploaded by the first configured prefix that starts their invoice
     ''' number. Settings order decides ties. A return matching no prefix goes under an empty key.
     ''' </summary>
-    Private Function ExportReturns(ByVal scConnection As SqlCeConnection) As Dictionary(Of String, DataTable)
+    Private Shared Function ExportReturns(ByVal scConnection As SqlCeConnection) As Dictionary(Of String, DataTable)
         Dim dctReturns As New Dictionary(Of String, DataTable)
 
         Using dtTable As DataTable = clsDbReturns.SelectDataTable(scConnection, New SqlCeParameter() {SQLCECreateParameter("@ReturnUploaded", CType(0, Boolean))})

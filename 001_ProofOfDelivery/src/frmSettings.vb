@@ -76,7 +76,7 @@ Public Class frmSettings
                 Using objForm As New frmSettingsGpsProvisioning
                     objForm.ShowDialog()
 
-                    txtDeviceName.Text = g_objSettings.DeviceName
+                    ShowProvisionedSettings()
 
                 End Using
             End If
@@ -97,17 +97,25 @@ Public Class frmSettings
         Using objForm As New frmSettingsGpsProvisioning
             objForm.ShowDialog()
 
-            txtDeviceName.Text = g_objSettings.DeviceName
-            txtSyncAddress.Text = g_objSettings.SyncAddress
-
-            nudGpsSampleInterval.Value = CDec(Math.Min(Math.Max(Int(g_objSettings.GpsSampleInterval.TotalSeconds), 0), 3600))
-            nudGpsUploadInterval.Value = CDec(Math.Min(Math.Max(Int(g_objSettings.GpsUploadInterval.TotalSeconds), 0), 3600))
-
-            nudGpsUploadInterval.Minimum = nudGpsSampleInterval.Value
+            ShowProvisionedSettings()
 
         End Using
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Puts what provisioning saves back in the boxes, so OK keeps it.
+    ''' </summary>
+    Private Sub ShowProvisionedSettings()
+        txtDeviceName.Text = g_objSettings.DeviceName
+        txtSyncAddress.Text = g_objSettings.SyncAddress
+        cbContractorMode.Checked = g_objSettings.ContractorMode
+
+        nudGpsSampleInterval.Value = CDec(Math.Min(Math.Max(Int(g_objSettings.GpsSampleInterval.TotalSeconds), 0), 3600))
+        nudGpsUploadInterval.Value = CDec(Math.Min(Math.Max(Int(g_objSettings.GpsUploadInterval.TotalSeconds), 0), 3600))
+
+        nudGpsUploadInterval.Minimum = nudGpsSampleInterval.Value
     End Sub
 #End Region
 

@@ -126,7 +126,7 @@ Public Class frmSync
                 'Go for each sync source.
                 For Each clsSource As clsSettings.SyncSource In g_objSettings.SyncSources
                     'Start uploading any background data.
-                    StartTask(New clsDataUploadUpdateTask(clsSource.Prefix, clsSource.Name, clsSource.Address))
+                    StartTask(New clsDataUploadUpdateTask(clsSource.Prefix, clsSource.Name, clsSource.Address) With {.UploadReturns = m_blnUploadReturns})
                 Next
             Else
                 'Use the original database
@@ -263,7 +263,7 @@ Public Class frmSync
 
     ''' <summary>
     ''' Each block sets the stage counter first and then falls through to the next block when its
-    ''' phase is switched off. For example, with UpdateSoftware off and UploadOrders on, one call
+    ''' phase is switched off or starts no task. For example, with UpdateSoftware off and UploadOrders on, one call
     ''' moves 0 to 1 to 2 and starts phase 2. Only stage 5 ends without starting a phase.
     ''' </summary>
     Private Sub InvokeStartNextUpdateStage()
@@ -319,7 +319,8 @@ Public Class frmSync
             If m_blnDownloadOrders Then
                 FinishPhase()
                 StartPhase5()
-                Exit Sub
+                ' With every sync source disabled no download starts, and the sync ends here.
+                If m_lstUpdateTasks.Count > 0 Then Exit Sub
             End If
         End If
 
@@ -418,11 +419,19 @@ Public Class frmSync
             'Start the next update phase.
             StartNextUpdateStage()
         ElseIf TypeOf sender Is clsDataUploadUpdateTask Then
+            ' Uploads finish on their own threads; the check runs on the form's thread, where the
+            ' stage moves, one finished upload at a time.
+            If Me.InvokeRequired Then
+                Me.Invoke(New EventHandler(AddressOf UpdateTask_ProcessFinished), sender, e)
+                Exit Sub
+            End If
+
             'Check if all upload tasks are now complete.
-            Dim blnAllUploadsComplete As Boolean = True
+            Dim blnAllUploadsComplete As Boolean = m_lstUpdateTasks.Contains(CType(sender, clsUpdateTask))
 
             ' The list holds only this phase's tasks, so the stage moves on once, when the last
-            ' upload source finishes. The order they finish in does not matter.
+            ' upload source finishes; an upload no longer in the list moves nothing. The order
+            ' they finish in does not matter.
             For Each utTask As clsUpdateTask In m_lstUpdateTasks
                 'Check if the task is one of mine.
                 If TypeOf utTask Is clsDataUploadUpdateTask AndAlso Not utTask.Complete Then
