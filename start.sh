@@ -1,12 +1,12 @@
 #!/usr/bin/env bash
 # Starts ProofOfDelivery (or the program named, e.g. SoftwareUpdate) as on a handheld, after the
 # build (test.sh). As root it first sets up what every device has: the registry key
-# HKLM\Software\Apps, which the start checks for, and \windows\wceload.exe, the CAB installer
-# (stubs/wceload). Where there is no display it runs on a virtual one of the handheld's size, with
-# a window manager: Mono activates forms through one.
+# HKLM\Software\Apps, which the start checks for, the folder \Temp, and \windows\wceload.exe,
+# the CAB installer (stubs/wceload). Where there is no display it runs on a virtual one of the
+# handheld's size, with a window manager: Mono activates forms through one.
 set -e
 here=$(cd "$(dirname "$0")" && pwd)
-mkdir -p /etc/mono/registry/LocalMachine/software/apps
+mkdir -p /etc/mono/registry/LocalMachine/software/apps /Temp
 install -D -m 755 "$here/stubs/wceload/wceload" /windows/wceload.exe
 cd "$here/001_ProofOfDelivery/src/bin/Release/net48"
 export MONO_IOMAP=all

@@ -1,17 +1,18 @@
 Imports System.Threading
 
 ''' <summary>
-''' The office servers' stand-in, started on a free port with a copy of its example data whose
-''' addresses point at that port.
+''' The office servers' stand-in, started on a free port (or the one given) with a copy of its
+''' example data whose addresses point at that port.
 ''' </summary>
 Public Class OfficeServer
     Implements IDisposable
 
-    Public ReadOnly Url As String = "http://127.0.0.1:" & FreePort() & "/"
+    Public ReadOnly Url As String
     Public ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "office-" & Guid.NewGuid.ToString("N"))
     Private m_pServer As Process
 
-    Public Sub New()
+    Public Sub New(Optional ByVal intPort As Integer = 0)
+        Url = "http://127.0.0.1:" & If(intPort = 0, FreePort(), intPort) & "/"
         Dim strExample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "Server", "data")
         Directory.CreateDirectory(Path.Combine(DataFolder, "files"))
         File.WriteAllText(Path.Combine(DataFolder, "office.xml"), File.ReadAllText(Path.Combine(strExample, "office.xml")).Replace("http://127.0.0.1:8080/", Url))
@@ -61,7 +62,7 @@ Module FormHelpers
                                         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
                                             If frmOpen.GetType.Name = "MessageBoxForm" Then
                                                 lstTexts.Add(frmOpen.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmOpen) & frmOpen.Text)
-                                                frmOpen.Close()
+                                                frmOpen.AcceptButton.PerformClick()
                                             ElseIf TypeOf frmOpen Is frmSync AndAlso CType(frmOpen, frmSync).butClose.Enabled Then
                                                 frmOpen.Close()
                                             End If

@@ -56,7 +56,10 @@ Namespace Intermec.Multimedia
             Directory.CreateDirectory(SnapshotFile.Directory)
             Using bmpBlank As New Bitmap(640, 480)
                 Graphics.FromImage(bmpBlank).Clear(Color.White)
-                bmpBlank.Save(strFile, Imaging.ImageFormat.Jpeg)
+                ' Through a managed stream, so the device path maps as every other file's does.
+                Using fsFile As New FileStream(strFile, FileMode.Create)
+                    bmpBlank.Save(fsFile, Imaging.ImageFormat.Jpeg)
+                End Using
             End Using
             RaiseEvent SnapshotEvent(Me, New SnapshotArgs With {.Status = SnapshotStatus.Successful, .Filename = strFile})
         End Sub

@@ -1,5 +1,5 @@
 ' Stand-in for the office's servers: the DeliverySyncService and ValtatiaGPS API SOAP services and
-' the update files. It listens on 127.0.0.1 at the port given, keeps its data in office.xml in the
+' the update files. It answers any host name at the port given, keeps its data in office.xml in the
 ' folder given, records every upload under received/ there, and serves files/ there. It takes any
 ' key: it stands in for the sign-in part too.
 '
@@ -23,9 +23,10 @@ Module Server
         m_strData = Path.GetFullPath(args(1))
         m_xdOffice = XDocument.Load(Path.Combine(m_strData, "office.xml"))
         Dim hlListener As New HttpListener
-        hlListener.Prefixes.Add("http://127.0.0.1:" & args(0) & "/")
+        ' Any host name on the port: an address that the code names can be pointed at this machine.
+        hlListener.Prefixes.Add("http://*:" & args(0) & "/")
         hlListener.Start()
-        Console.WriteLine("Listening on http://127.0.0.1:" & args(0) & "/ with " & m_strData)
+        Console.WriteLine("Listening on port " & args(0) & " with " & m_strData)
 
         Do
             Dim hlcContext As HttpListenerContext = hlListener.GetContext()
