@@ -30,6 +30,20 @@ Public Class DeliveryTests
     End Sub
 
     <Fact>
+    Public Sub TheCountsScreen_GoesNoFurtherWithACountThatIsNoWholeNumber()
+        NewDatabase()
+        TodaysOrder("AA101", False)
+
+        Using frmCounts As New frmDeliveryQuantities With {.DataRow = clsDbOrder.SelectDataTable().Rows(0)}
+            frmCounts.Show()
+            frmCounts.txtDeliveredCartonCount.Text = "1.5"
+            frmCounts.butScanItems.PerformClick()
+            frmCounts.butNext.PerformClick()
+            Assert.Equal(DialogResult.None, frmCounts.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ItemsScreen_EnablesNextAtTheRightCountOnly_AndDeletesTheTappedScan()
         g_objSettings = New clsSettings
         Dim derEvent As New clsDbDeliveryEvent.DeliveryEventRecord("AA", 101, 1) With {.DeliveredCartonCount = 1, .DeliveredHookCount = 1}

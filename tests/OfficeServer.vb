@@ -52,17 +52,17 @@ Module FormHelpers
     End Sub
 
     ''' <summary>
-    ''' Runs aWork while a user answers the dialogs it opens: each message box with its default button,
-    ''' a sync once it may be closed. Returns the message boxes' texts.
+    ''' Runs aWork while a user answers the dialogs it opens: each message box with drAnswer (None: its
+    ''' default button), a sync once it may be closed. Returns the message boxes' texts.
     ''' </summary>
-    Public Function AnswerDialogs(ByVal aWork As Action) As List(Of String)
+    Public Function AnswerDialogs(ByVal aWork As Action, Optional ByVal drAnswer As DialogResult = DialogResult.None) As List(Of String)
         Dim lstTexts As New List(Of String)
         Using tClose As New Windows.Forms.Timer With {.Interval = 100}
             AddHandler tClose.Tick, Sub()
                                         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
                                             If frmOpen.GetType.Name = "MessageBoxForm" Then
                                                 lstTexts.Add(frmOpen.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmOpen) & frmOpen.Text)
-                                                frmOpen.AcceptButton.PerformClick()
+                                                If drAnswer = DialogResult.None Then frmOpen.AcceptButton.PerformClick() Else frmOpen.DialogResult = drAnswer
                                             ElseIf TypeOf frmOpen Is frmSync AndAlso CType(frmOpen, frmSync).butClose.Enabled Then
                                                 frmOpen.Close()
                                             End If

@@ -18,7 +18,7 @@ Public Class ReturnTests
     End Sub
 
     <Fact>
-    Public Sub TheDetailsScreen_PutsATemplateInTheNotes_AndRefusesAnInvalidCount()
+    Public Sub TheDetailsScreen_PutsATemplateInTheNotes_AndRefusesACountThatIsNoWholeNumber()
         NewDatabase()
         clsDbReturnTemplate.Insert(1, "Damaged in transit")
 
@@ -28,7 +28,7 @@ Public Class ReturnTests
             Assert.Equal("Damaged in transit", frmDetails.txtNotes.Text)
             Assert.Equal(0, frmDetails.cmbTemplate.SelectedIndex)
 
-            frmDetails.txtReturnedCartonCount.Text = "two"
+            frmDetails.txtReturnedCartonCount.Text = "1.5"
             Assert.Equal({"Please enter a valid carton count.Return"}, AnswerDialogs(Sub() frmDetails.butNext.PerformClick()))
         End Using
     End Sub

@@ -21,4 +21,21 @@ Public Class SettingsTests
         Assert.False(objSource.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub SyncSources_NewAfterAnEditAsksOnce_AndOkKeepsAnInvalidEntryOut()
+        g_objSettings = New clsSettings
+        g_objSettings.SyncSources.Add(New clsSettings.SyncSource("North", "NO", "http://127.0.0.1:1/", True))
+
+        Using frmSources As New frmSettingsSyncSources
+            frmSources.Show()
+            frmSources.txtName.Text = "North 2"
+            Assert.Single(AnswerDialogs(Sub() frmSources.butNew.PerformClick(), DialogResult.No))
+            Assert.Equal({"North", ""}, From drSource As DataRow In CType(frmSources.dgSyncSources.DataSource, DataTable).Rows Select drSource("Name"))
+
+            Assert.Equal({"Entry not saved. Save it now?Save Entry", "Please enter a name.Sync Sources"}, AnswerDialogs(Sub() frmSources.butOk.PerformClick()))
+            Assert.Equal(DialogResult.None, frmSources.DialogResult)
+            Assert.Equal({"North"}, From objSource In g_objSettings.SyncSources Select objSource.Name)
+        End Using
+    End Sub
+
 End Class

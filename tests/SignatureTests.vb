@@ -32,4 +32,13 @@ Public Class SignatureTests
         Assert.Equal(abytData, scCopy.GetSignatureData())
     End Sub
 
+    <Fact>
+    Public Sub ASignatureFromASmallerPad_IsScaledUpToThisOne()
+        Dim scPad As New SignatureCapture With {.Size = New Size(200, 100)}
+        ' Saved on a 100x50 pad: one point at (10, 20).
+        scPad.SetSignatureData(New Byte() {100, 0, 50, 0, 10, 80, 0})
+        ' Now at (20, 40) on this 200x100 pad.
+        Assert.Equal(New Byte() {200, 0, 100, 0, 20, 160, 0}, scPad.GetSignatureData())
+    End Sub
+
 End Class

@@ -144,7 +144,7 @@ Public Class RotatedLabel
     End Sub
 
     Private Sub RotatedLabel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        System.Diagnostics.Debugger.Break()
+        If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
     End Sub
 
 End Class

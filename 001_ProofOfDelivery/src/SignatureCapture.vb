@@ -245,7 +245,7 @@ Public Class SignatureCapture
                 sngAngleInRadians = CSng(Math.Atan2(lstPoints(1).X - lstPoints(0).X, lstPoints(1).Y - lstPoints(0).Y))
                 pPrevPoint = lstPoints(1)
                 Do
-                    sngAngleInRadians2 = CSng(Math.Atan2(pPrevPoint.X - lstPoints(intJ).X, pPrevPoint.Y - lstPoints(intJ).Y))
+                    sngAngleInRadians2 = CSng(Math.Atan2(lstPoints(intJ).X - pPrevPoint.X, lstPoints(intJ).Y - pPrevPoint.Y))
                     sngDistance2 = CSng(Math.Sqrt((lstPoints(intJ - 1).X - lstPoints(intJ).X) ^ 2 + (lstPoints(intJ - 1).Y - lstPoints(intJ).Y) ^ 2))
 
                     ' AndAlso binds tighter than OrElse. A point is kept if all three angle tests
@@ -327,8 +327,8 @@ Public Class SignatureCapture
         'Read the first four bytes as the dimensions of the signature data created
         'on the device.  Calculate the scale between this and the control size for
         'our point translation.
-        sngXScale = CSng(abytData(0) Or (CInt(abytData(1)) << 8)) / CSng(ClientSize.Width)
-        sngYScale = CSng(abytData(2) Or (CInt(abytData(3)) << 8)) / CSng(ClientSize.Height)
+        sngXScale = CSng(ClientSize.Width) / CSng(abytData(0) Or (CInt(abytData(1)) << 8))
+        sngYScale = CSng(ClientSize.Height) / CSng(abytData(2) Or (CInt(abytData(3)) << 8))
 
         ' The data must be the 4 header bytes followed by whole 3-byte records.
         For intI = 4 To abytData.Length - 1 Step 3

@@ -28,8 +28,8 @@ Public Class clsDataDownloadUpdateTask
             UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Setting time")
 
             Dim dtServerTime As DateTime = objSource.TimestampUTC
-            SetSystemDateTime(dtServerTime)
             objSource.TimeclockUpdating(DateTime.UtcNow, dtServerTime)
+            SetSystemDateTime(dtServerTime)
 
             UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Downloading orders")
             Using dtOrders As DataTable = objSource.SyncService.GetOrderDataTable(objSource.Key)

@@ -35,8 +35,8 @@ Public Class clsDataUploadUpdateTask
             UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Setting time")
 
             Dim dtServerTime As DateTime = objSource.TimestampUTC
-            SetSystemDateTime(dtServerTime)
             objSource.TimeclockUpdating(DateTime.UtcNow, dtServerTime)
+            SetSystemDateTime(dtServerTime)
 
             UpdateStatus(ProofOfDelivery.UpdateStatus.Processing, "Uploading deliveries")
             Using scConnection As SqlCeConnection = SQLCEConnect()

@@ -98,8 +98,8 @@ Public Class clsMasterDataUpdateTask
             ' This is the server time, derived from the time fetched in Initialize. Key also
             ' depends on it, so the device clock is set before any authenticated call.
             Dim dtServerTime As DateTime = objSource.TimestampUTC
-            SetSystemDateTime(dtServerTime)
             objSource.TimeclockUpdating(DateTime.UtcNow, dtServerTime)
+            SetSystemDateTime(dtServerTime)
 
             ' Only returns whose invoice number matches this source's prefix are sent here.
             ' Returns for other prefixes stay in the database for their own source's upload task

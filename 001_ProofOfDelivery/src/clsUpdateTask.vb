@@ -116,6 +116,7 @@ Public MustInherit Class clsUpdateTask
             Try
                 SyncLock m_objSyncObject
                     m_blnComplete = False
+                    m_blnFailed = False
                 End SyncLock
 
                 RaiseEvent StatusUpdated(Me, New UpdateTaskStatusUpdatedEventArgs(ProofOfDelivery.UpdateStatus.Pending, "Starting"))

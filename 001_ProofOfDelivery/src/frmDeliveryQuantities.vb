@@ -47,8 +47,8 @@ Public Class frmDeliveryQuantities
     End Sub
 
     Private Sub butScanItems_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butScanItems.Click
-        ' If any box is not numeric, the click does nothing and shows no message.
-        If IsNumeric(txtHooksUsed.Text) And IsNumeric(txtHooksReturned.Text) And IsNumeric(txtDeliveredCartonCount.Text) And IsNumeric(txtDeliveredHookCount.Text) Then
+        ' If any box is not a whole number, the click does nothing and shows no message.
+        If Integer.TryParse(txtHooksUsed.Text, Nothing) And Integer.TryParse(txtHooksReturned.Text, Nothing) And Integer.TryParse(txtDeliveredCartonCount.Text, Nothing) And Integer.TryParse(txtDeliveredHookCount.Text, Nothing) Then
             Dim derDeliveryEvent As clsDbDeliveryEvent.DeliveryEventRecord
             ' A new record is built on each click from the row keys and the current box values.
             derDeliveryEvent = New clsDbDeliveryEvent.DeliveryEventRecord(CStr(m_drRow.Item("Source")), CInt(m_drRow.Item("OrderID")), CInt(m_drRow.Item("DeliveryID")))
@@ -77,7 +77,7 @@ Public Class frmDeliveryQuantities
     ''' Same checks and record as Scan Items, but this goes on to payment collection.
     ''' </summary>
     Private Sub butNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butNext.Click
-        If IsNumeric(txtHooksUsed.Text) And IsNumeric(txtHooksReturned.Text) And IsNumeric(txtDeliveredCartonCount.Text) And IsNumeric(txtDeliveredHookCount.Text) Then
+        If Integer.TryParse(txtHooksUsed.Text, Nothing) And Integer.TryParse(txtHooksReturned.Text, Nothing) And Integer.TryParse(txtDeliveredCartonCount.Text, Nothing) And Integer.TryParse(txtDeliveredHookCount.Text, Nothing) Then
             Dim derDeliveryEvent As clsDbDeliveryEvent.DeliveryEventRecord
             derDeliveryEvent = New clsDbDeliveryEvent.DeliveryEventRecord(CStr(m_drRow.Item("Source")), CInt(m_drRow.Item("OrderID")), CInt(m_drRow.Item("DeliveryID")))
 

@@ -20,14 +20,14 @@ Public Class frmReturnDetails
     End Sub
 
     Private Sub butNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butNext.Click
-        If IsNumeric(txtReturnedCartonCount.Text) = False Then
+        If Integer.TryParse(txtReturnedCartonCount.Text, Nothing) = False Then
             MsgBox("Please enter a valid carton count.", , "Return")
             txtReturnedCartonCount.Focus()
             txtReturnedCartonCount.SelectAll()
             Exit Sub
         End If
 
-        If IsNumeric(txtReturnedHookCount.Text) = False Then
+        If Integer.TryParse(txtReturnedHookCount.Text, Nothing) = False Then
             MsgBox("Please enter a valid hook count.", , "Return")
             txtReturnedHookCount.Focus()
             txtReturnedHookCount.SelectAll()

@@ -82,6 +82,8 @@ Public Class frmSettingsSyncSources
 
         End If
 
+        ' The entry is answered for either way, so the grid's move to the new row asks no more.
+        m_blnSaved = True
         m_drActiveRow = m_dtSyncSources.NewRow
         m_drActiveRow("Name") = ""
         m_drActiveRow("Prefix") = ""
@@ -140,7 +142,11 @@ Public Class frmSettingsSyncSources
 
         'If the entry isn't saved, ask the user if they want to save it
         If Not m_blnSaved Then
-            If MsgBox("Entry not saved. Save it now?", MsgBoxStyle.YesNo, "Save Entry") = MsgBoxResult.Yes Then UpdateExisting()
+            If MsgBox("Entry not saved. Save it now?", MsgBoxStyle.YesNo, "Save Entry") = MsgBoxResult.Yes Then
+                ' On failed validation nothing is saved and the screen stays open.
+                If Not Validate() Then Return
+                UpdateExisting()
+            End If
 
         End If
 
