@@ -38,7 +38,7 @@ Public Class frmDeliveryPayment
     ''' <summary>
     ''' Populate reads DeliveryEvent, so callers set it before showing the form.
     ''' </summary>
-    Private Sub frmDeliveryStart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDeliveryPayment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Populate()
     End Sub
 

@@ -29,7 +29,7 @@ Public Class frmDeliveryQuantities
         End Set
     End Property
 
-    Private Sub frmDeliveryHardware_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDeliveryQuantities_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Populate()
     End Sub
 

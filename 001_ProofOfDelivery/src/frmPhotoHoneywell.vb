@@ -24,7 +24,7 @@ Public Class frmPhotoHoneywell
         End Set
     End Property
 
-    Private Sub frmCamera_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPhotoHoneywell_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Create and connect the CameraAssembly object
             m_CamHoneywell = New CameraAssembly
@@ -41,7 +41,7 @@ Public Class frmPhotoHoneywell
 
     End Sub
 
-    Private Sub frmCamera_Closing(ByVal sender As Object, _
+    Private Sub frmPhotoHoneywell_Closing(ByVal sender As Object, _
            ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         Try
@@ -53,7 +53,7 @@ Public Class frmPhotoHoneywell
 
     End Sub
 
-    Private Sub frmCamera_Activated(ByVal sender As Object, _
+    Private Sub frmPhotoHoneywell_Activated(ByVal sender As Object, _
             ByVal e As System.EventArgs) Handles MyBase.Activated
 
         If Not m_blnInitialized Then
@@ -84,7 +84,7 @@ Public Class frmPhotoHoneywell
     ''' <summary>
     ''' Taps on the form, the preview or Snap all capture, but only while the flag is set.
     ''' </summary>
-    Private Sub Form1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Click, pbCamera.Click, butSnap.Click
+    Private Sub frmPhotoHoneywell_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Click, pbCamera.Click, butSnap.Click
 
         If m_blnInitialized Then
             Try

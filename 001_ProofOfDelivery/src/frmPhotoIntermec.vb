@@ -38,7 +38,7 @@ Public Class frmPhotoIntermec
 
     End Sub
 
-    Private Sub frmCamera_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmPhotoIntermec_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Try
             ' reset and release the camera object - MUST do to fully release the camera!!!
             Me.m_cImager.Dispose()
@@ -52,7 +52,7 @@ Public Class frmPhotoIntermec
         Me.m_cImager.Snapshot(Intermec.Multimedia.Camera.ImageResolutionType.High)
     End Sub
 
-    Private Sub Form1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click, pbCamera.Click, butSnap.Click
+    Private Sub frmPhotoIntermec_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click, pbCamera.Click, butSnap.Click
         Try
             Cursor.Current = Cursors.WaitCursor
             Me.CapturePhoto()

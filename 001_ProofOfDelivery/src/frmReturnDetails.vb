@@ -15,7 +15,7 @@ Public Class frmReturnDetails
     ''' <summary>
     ''' ReturnRecord must be set before the form is shown, because Populate reads it on Load.
     ''' </summary>
-    Private Sub frmReturnStart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmReturnDetails_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Populate()
     End Sub
 

@@ -13,7 +13,7 @@ Public Class frmReturnPhotos
     ''' <summary>
     ''' ReturnRecord must be set before the form is shown, since loading reads it directly.
     ''' </summary>
-    Private Sub frmReturnStart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmReturnPhotos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblInvoiceNo.Text = m_rrReturn.InvoiceNo
         lblCompany.Text = m_rrReturn.CompanyName
     End Sub

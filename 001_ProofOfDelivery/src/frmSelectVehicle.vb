@@ -7,7 +7,7 @@ Public Class frmSelectVehicle
 
 #Region " Event Handlers "
 
-    Private Sub frmSignIn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectVehicle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Populate()
 

@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports ProofOfDelivery.ValtatiaGps
 
 Public Class frmSettingsGpsProvisioning
-    Private Sub frmSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSettingsGpsProvisioning_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PopulateForm()
     End Sub
 

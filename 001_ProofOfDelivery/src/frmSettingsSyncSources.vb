@@ -12,7 +12,7 @@ Public Class frmSettingsSyncSources
     ''' </summary>
     Private m_blnSaved As Boolean = True
 
-    Private Sub frmSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSettingsSyncSources_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Populate the listbox
         PopulateList()
