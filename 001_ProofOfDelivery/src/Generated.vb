@@ -18,11 +18,11 @@ Public Class clsDbEmployee
     Public Shared Sub Insert(ByVal intEmployeeID As Integer, ByVal strEmployeeName As String, ByVal abytEmployeePasswordHash() As Byte, ByVal abytEmployeePasswordSalt() As Byte)
         ' The hash and salt are bound as binary so the bytes are stored unchanged rather than
         ' converted to text.
-        SQLCEExecuteSQLStatement("INSERT INTO [Employee] ([EmployeeID], [EmployeeName], [EmployeePasswordHash], [EmployeePasswordSalt]) VALUES (@EmployeeID, @EmployeeName, @EmployeePasswordHash, @EmployeePasswordSalt)", New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", DirectCast(intEmployeeID, Object)), SQLCECreateParameter("@EmployeeName", DirectCast(strEmployeeName, Object)), SQLCECreateParameter("@EmployeePasswordHash", SqlDbType.Binary, DirectCast(abytEmployeePasswordHash, Object)), SQLCECreateParameter("@EmployeePasswordSalt", SqlDbType.Binary, DirectCast(abytEmployeePasswordSalt, Object))})
+        SQLCEExecuteSQLStatement("INSERT INTO [Employee] ([EmployeeID], [EmployeeName], [EmployeePasswordHash], [EmployeePasswordSalt]) VALUES (@EmployeeID, @EmployeeName, @EmployeePasswordHash, @EmployeePasswordSalt)", New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", intEmployeeID), SQLCECreateParameter("@EmployeeName", strEmployeeName), SQLCECreateParameter("@EmployeePasswordHash", SqlDbType.Binary, abytEmployeePasswordHash), SQLCECreateParameter("@EmployeePasswordSalt", SqlDbType.Binary, abytEmployeePasswordSalt)})
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Insert(ByVal scConnection As SqlCeConnection, ByVal intEmployeeID As Integer, ByVal strEmployeeName As String, ByVal abytEmployeePasswordHash() As Byte, ByVal abytEmployeePasswordSalt() As Byte)
-        SQLCEExecuteSQLStatement("INSERT INTO [Employee] ([EmployeeID], [EmployeeName], [EmployeePasswordHash], [EmployeePasswordSalt]) VALUES (@EmployeeID, @EmployeeName, @EmployeePasswordHash, @EmployeePasswordSalt)", scConnection, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", DirectCast(intEmployeeID, Object)), SQLCECreateParameter("@EmployeeName", DirectCast(strEmployeeName, Object)), SQLCECreateParameter("@EmployeePasswordHash", SqlDbType.Binary, DirectCast(abytEmployeePasswordHash, Object)), SQLCECreateParameter("@EmployeePasswordSalt", SqlDbType.Binary, DirectCast(abytEmployeePasswordSalt, Object))})
+        SQLCEExecuteSQLStatement("INSERT INTO [Employee] ([EmployeeID], [EmployeeName], [EmployeePasswordHash], [EmployeePasswordSalt]) VALUES (@EmployeeID, @EmployeeName, @EmployeePasswordHash, @EmployeePasswordSalt)", scConnection, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", intEmployeeID), SQLCECreateParameter("@EmployeeName", strEmployeeName), SQLCECreateParameter("@EmployeePasswordHash", SqlDbType.Binary, abytEmployeePasswordHash), SQLCECreateParameter("@EmployeePasswordSalt", SqlDbType.Binary, abytEmployeePasswordSalt)})
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Function SelectDataTable(ByVal ParamArray aspParams() As SqlCeParameter) As DataTable
@@ -39,20 +39,20 @@ Public Class clsDbEmployee
         ' The SET list is built from the caller's parameters, and the key is then appended as
         ' @EmployeeID. That name therefore identifies the row and must not be used for a
         ' column value.
-        SQLCEExecuteSQLStatement("UPDATE [Employee]" & SQLCECreateSet(aspParams) & " WHERE [EmployeeID] = @EmployeeID", SQLCEAddParam(aspParams, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", DirectCast(intEmployeeID, Object))}))
+        SQLCEExecuteSQLStatement("UPDATE [Employee]" & SQLCECreateSet(aspParams) & " WHERE [EmployeeID] = @EmployeeID", SQLCEAddParam(aspParams, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", intEmployeeID)}))
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Update(ByVal scConnection As SqlCeConnection, ByVal intEmployeeID As Integer, ByVal ParamArray aspParams() As SqlCeParameter)
-        SQLCEExecuteSQLStatement("UPDATE [Employee]" & SQLCECreateSet(aspParams) & " WHERE [EmployeeID] = @EmployeeID", scConnection, SQLCEAddParam(aspParams, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", DirectCast(intEmployeeID, Object))}))
+        SQLCEExecuteSQLStatement("UPDATE [Employee]" & SQLCECreateSet(aspParams) & " WHERE [EmployeeID] = @EmployeeID", scConnection, SQLCEAddParam(aspParams, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", intEmployeeID)}))
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Delete(ByVal intEmployeeID As Integer)
         ' Deleting an ID that does not exist affects zero rows and is not an error.
-        SQLCEExecuteSQLStatement("DELETE FROM [Employee] WHERE EmployeeID = @EmployeeID", New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", DirectCast(intEmployeeID, Object))})
+        SQLCEExecuteSQLStatement("DELETE FROM [Employee] WHERE EmployeeID = @EmployeeID", New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", intEmployeeID)})
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Delete(ByVal scConnection As SqlCeConnection, ByVal intEmployeeID As Integer)
-        SQLCEExecuteSQLStatement("DELETE FROM [Employee] WHERE EmployeeID = @EmployeeID", scConnection, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", DirectCast(intEmployeeID, Object))})
+        SQLCEExecuteSQLStatement("DELETE FROM [Employee] WHERE EmployeeID = @EmployeeID", scConnection, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", intEmployeeID)})
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Clear()
@@ -82,7 +82,7 @@ Public Class clsDbGps
         ' lock keeps other code that takes the same lock from slipping an insert in between.
         SyncLock modGeneral.g_objDatabaseLockObj
             Using scConnection As SqlCeConnection = SQLCEConnect()
-                SQLCEExecuteSQLStatement("INSERT INTO [Gps] ([EmployeeID], [TimeStampUTC], [Latitude], [Longitude]) VALUES (@EmployeeID, @TimeStampUTC, @Latitude, @Longitude)", scConnection, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", DirectCast(intEmployeeID, Object)), SQLCECreateParameter("@TimeStampUTC", DirectCast(dtTimeStampUTC, Object)), SQLCECreateParameter("@Latitude", DirectCast(dblLatitude, Object)), SQLCECreateParameter("@Longitude", DirectCast(dblLongitude, Object))})
+                SQLCEExecuteSQLStatement("INSERT INTO [Gps] ([EmployeeID], [TimeStampUTC], [Latitude], [Longitude]) VALUES (@EmployeeID, @TimeStampUTC, @Latitude, @Longitude)", scConnection, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", intEmployeeID), SQLCECreateParameter("@TimeStampUTC", dtTimeStampUTC), SQLCECreateParameter("@Latitude", dblLatitude), SQLCECreateParameter("@Longitude", dblLongitude)})
                 ' CInt narrows the identity value returned by the query into the Integer key
                 ' type of GpsID.
                 Insert = CInt(SQLCEReturnScalar("SELECT @@IDENTITY", scConnection, New SqlCeParameter(-1) {}))
@@ -96,7 +96,7 @@ Public Class clsDbGps
     ''' </summary>
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Function Insert(ByVal scConnection As SqlCeConnection, ByVal intEmployeeID As Integer, ByVal dtTimeStampUTC As DateTime, ByVal dblLatitude As Double, ByVal dblLongitude As Double) As Integer
-        SQLCEExecuteSQLStatement("INSERT INTO [Gps] ([EmployeeID], [TimeStampUTC], [Latitude], [Longitude]) VALUES (@EmployeeID, @TimeStampUTC, @Latitude, @Longitude)", scConnection, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", DirectCast(intEmployeeID, Object)), SQLCECreateParameter("@TimeStampUTC", DirectCast(dtTimeStampUTC, Object)), SQLCECreateParameter("@Latitude", DirectCast(dblLatitude, Object)), SQLCECreateParameter("@Longitude", DirectCast(dblLongitude, Object))})
+        SQLCEExecuteSQLStatement("INSERT INTO [Gps] ([EmployeeID], [TimeStampUTC], [Latitude], [Longitude]) VALUES (@EmployeeID, @TimeStampUTC, @Latitude, @Longitude)", scConnection, New SqlCeParameter() {SQLCECreateParameter("@EmployeeID", intEmployeeID), SQLCECreateParameter("@TimeStampUTC", dtTimeStampUTC), SQLCECreateParameter("@Latitude", dblLatitude), SQLCECreateParameter("@Longitude", dblLongitude)})
         Insert = CInt(SQLCEReturnScalar("SELECT @@IDENTITY", scConnection, New SqlCeParameter(-1) {}))
     End Function
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -111,19 +111,19 @@ Public Class clsDbGps
     Public Shared Sub Update(ByVal intGpsID As Integer, ByVal ParamArray aspParams() As SqlCeParameter)
         ' The same rule applies here: @GpsID is bound to the row key, after the caller's SET
         ' parameters.
-        SQLCEExecuteSQLStatement("UPDATE [Gps]" & SQLCECreateSet(aspParams) & " WHERE [GpsID] = @GpsID", SQLCEAddParam(aspParams, New SqlCeParameter() {SQLCECreateParameter("@GpsID", DirectCast(intGpsID, Object))}))
+        SQLCEExecuteSQLStatement("UPDATE [Gps]" & SQLCECreateSet(aspParams) & " WHERE [GpsID] = @GpsID", SQLCEAddParam(aspParams, New SqlCeParameter() {SQLCECreateParameter("@GpsID", intGpsID)}))
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Update(ByVal scConnection As SqlCeConnection, ByVal intGpsID As Integer, ByVal ParamArray aspParams() As SqlCeParameter)
-        SQLCEExecuteSQLStatement("UPDATE [Gps]" & SQLCECreateSet(aspParams) & " WHERE [GpsID] = @GpsID", scConnection, SQLCEAddParam(aspParams, New SqlCeParameter() {SQLCECreateParameter("@GpsID", DirectCast(intGpsID, Object))}))
+        SQLCEExecuteSQLStatement("UPDATE [Gps]" & SQLCECreateSet(aspParams) & " WHERE [GpsID] = @GpsID", scConnection, SQLCEAddParam(aspParams, New SqlCeParameter() {SQLCECreateParameter("@GpsID", intGpsID)}))
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Delete(ByVal intGpsID As Integer)
-        SQLCEExecuteSQLStatement("DELETE FROM [Gps] WHERE GpsID = @GpsID", New SqlCeParameter() {SQLCECreateParameter("@GpsID", DirectCast(intGpsID, Object))})
+        SQLCEExecuteSQLStatement("DELETE FROM [Gps] WHERE GpsID = @GpsID", New SqlCeParameter() {SQLCECreateParameter("@GpsID", intGpsID)})
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Delete(ByVal scConnection As SqlCeConnection, ByVal intGpsID As Integer)
-        SQLCEExecuteSQLStatement("DELETE FROM [Gps] WHERE GpsID = @GpsID", scConnection, New SqlCeParameter() {SQLCECreateParameter("@GpsID", DirectCast(intGpsID, Object))})
+        SQLCEExecuteSQLStatement("DELETE FROM [Gps] WHERE GpsID = @GpsID", scConnection, New SqlCeParameter() {SQLCECreateParameter("@GpsID", intGpsID)})
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Sub Clear()

@@ -71,7 +71,7 @@ Public Class RotatedLabel
         ' 96 dpi gives -12.
         lfFont.Height = CInt(-Me.Font.Size * (e.Graphics.DpiY / 72))
 
-        lfFont.Weight = CType(CInt(IIf((Me.Font.Style And FontStyle.Bold) <> 0, Microsoft.WindowsCE.Forms.LogFontWeight.Bold, Microsoft.WindowsCE.Forms.LogFontWeight.Regular)), Microsoft.WindowsCE.Forms.LogFontWeight)
+        lfFont.Weight = CType(IIf((Me.Font.Style And FontStyle.Bold) <> 0, Microsoft.WindowsCE.Forms.LogFontWeight.Bold, Microsoft.WindowsCE.Forms.LogFontWeight.Regular), Microsoft.WindowsCE.Forms.LogFontWeight)
         ' Any nonzero byte turns the flag on. 255 is used for on and 0 for off.
         lfFont.Italic = CByte(IIf((Me.Font.Style And FontStyle.Italic) <> 0, 255, 0))
         lfFont.Underline = CByte(IIf((Me.Font.Style And FontStyle.Underline) <> 0, 255, 0))
@@ -99,7 +99,6 @@ Public Class RotatedLabel
                             Case HorizontalAlignment.Right
                                 DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, CSng(Me.Width - szExtent.Width), 0, tsString)
                         End Select
-                        Exit Select
                     Case 1
                         Select Case m_haPropTextAlign
                             Case HorizontalAlignment.Left
@@ -109,7 +108,6 @@ Public Class RotatedLabel
                             Case HorizontalAlignment.Right
                                 DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, 0, szExtent.Width, tsString)
                         End Select
-                        Exit Select
                     Case 2
                         Select Case m_haPropTextAlign
                             Case HorizontalAlignment.Left
@@ -121,22 +119,17 @@ Public Class RotatedLabel
                             Case HorizontalAlignment.Right
                                 DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, szExtent.Width, Me.Height, tsString)
                         End Select
-                        Exit Select
                     Case 3
                         Select Case m_haPropTextAlign
                             Case HorizontalAlignment.Left
                                 ' For turn 3 the text runs downward from the right edge, so left
                                 ' alignment starts at the top.
                                 DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, Me.Width, 0, tsString)
-                                Exit Select
                             Case HorizontalAlignment.Center
                                 DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, Me.Width, CSng((Me.Height - szExtent.Width) / 2), tsString)
-                                Exit Select
                             Case HorizontalAlignment.Right
                                 DrawLogFontString(e.Graphics, lfFont, Me.Text, fNewFont, hbForeground, Me.Width, Me.Height - szExtent.Width, tsString)
-                                Exit Select
                         End Select
-                        Exit Select
                 End Select
             End Using
 

@@ -275,8 +275,7 @@ Public Class SignatureCapture
     Public Function GetSignatureData() As Byte()
         Dim lstSignatureData As New List(Of Byte)
         Dim blnFirstPoint As Boolean
-        Dim bytPenUp As Integer
-        Dim abytData As Byte()
+        Dim intPenUp As Integer
 
         'Add 4 bytes to the start of the data to store the size of the signature panel
         'to allow scaling on upload 
@@ -290,9 +289,9 @@ Public Class SignatureCapture
             blnFirstPoint = True
             For Each p As Point In lstLine
                 If blnFirstPoint Then
-                    bytPenUp = 0
+                    intPenUp = 0
                 Else
-                    bytPenUp = 1
+                    intPenUp = 1
                 End If
 
                 ' X and Y get 10 bits each (0 to 1023), and higher bits are dropped. For example,
@@ -301,15 +300,13 @@ Public Class SignatureCapture
                 lstSignatureData.Add(CByte((p.X >> 8) And &H3 Or (p.Y And &H3F) << 2))
                 ' Bit 4 is 0 on a stroke's first point and 1 after it. This is the only stroke
                 ' boundary in the data.
-                lstSignatureData.Add(CByte(((p.Y >> 6) And &HF) Or ((bytPenUp << 4) And &HF0)))
+                lstSignatureData.Add(CByte(((p.Y >> 6) And &HF) Or ((intPenUp << 4) And &HF0)))
 
                 blnFirstPoint = False
             Next
         Next
 
-        abytData = lstSignatureData.ToArray
-
-        Return abytData
+        Return lstSignatureData.ToArray
     End Function
 
     Public Sub SetSignatureData(ByVal abytData As Byte())
@@ -319,8 +316,8 @@ Public Class SignatureCapture
         Dim intI As Integer
         Dim sngXScale As Single
         Dim sngYScale As Single
-        Dim intX As Single
-        Dim intY As Single
+        Dim sngX As Single
+        Dim sngY As Single
 
         lstNewLine = New List(Of Point)
 
@@ -341,9 +338,9 @@ Public Class SignatureCapture
                 lstNewLine = New List(Of Point)
             End If
 
-            intX = CSng(abytData(intI) Or ((abytData(intI + 1) And &H3) << 8))
-            intY = CSng(((CByte((abytData(intI + 1) >> 2)) And &H3F) Or ((abytData(intI + 2) And &HF) << 6)))
-            pLinePoint = New Point(CInt(intX * sngXScale), CInt(intY * sngYScale))
+            sngX = CSng(abytData(intI) Or ((abytData(intI + 1) And &H3) << 8))
+            sngY = CSng(((CByte((abytData(intI + 1) >> 2)) And &H3F) Or ((abytData(intI + 2) And &HF) << 6)))
+            pLinePoint = New Point(CInt(sngX * sngXScale), CInt(sngY * sngYScale))
 
             lstNewLine.Add(pLinePoint)
         Next

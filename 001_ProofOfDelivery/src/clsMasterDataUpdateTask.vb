@@ -211,11 +211,11 @@ Public Class clsMasterDataUpdateTask
     ''' file gives an empty array, because bteImage(-1) has no elements.
     ''' </summary>
     Private Shared Function ReadFileBytes(ByVal strFileName As String) As Byte()
-        Dim lngSize As Integer = CInt(New FileInfo(strFileName).Length)
-        Dim bteImage(lngSize - 1) As Byte
+        Dim intSize As Integer = CInt(New FileInfo(strFileName).Length)
+        Dim bteImage(intSize - 1) As Byte
 
         Using objFile As New FileStream(strFileName, FileMode.Open)
-            objFile.Read(bteImage, 0, lngSize)
+            objFile.Read(bteImage, 0, intSize)
         End Using
 
         Return bteImage
@@ -228,7 +228,7 @@ Public Class clsMasterDataUpdateTask
     Private Shared Function ExportReturns(ByVal scConnection As SqlCeConnection) As Dictionary(Of String, DataTable)
         Dim dctReturns As New Dictionary(Of String, DataTable)
 
-        Using dtTable As DataTable = clsDbReturns.SelectDataTable(scConnection, New SqlCeParameter() {SQLCECreateParameter("@ReturnUploaded", CType(0, Boolean))})
+        Using dtTable As DataTable = clsDbReturns.SelectDataTable(scConnection, New SqlCeParameter() {SQLCECreateParameter("@ReturnUploaded", False)})
             For Each drRow As DataRow In dtTable.Rows
                 Dim strPrefix As String = ""
                 For Each objSource As clsSettings.SyncSource In g_objSettings.SyncSources

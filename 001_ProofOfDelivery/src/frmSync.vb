@@ -137,23 +137,19 @@ Public Class frmSync
 
     Private Sub StartPhase3()
         'Start uploading and downloading potential settings changes.
-        Dim utPhase3 As clsUpdateTask
-
-        utPhase3 = New clsUpdateSettingsTask
-        StartTask(utPhase3)
+        StartTask(New clsUpdateSettingsTask)
     End Sub
 
     Private Sub StartPhase4()
-        'Start uploading and downloading mster data.
-        Dim utPhase4 As clsUpdateTask
+        'Start uploading and downloading master data.
+        Dim utPhase4 As New clsMasterDataUpdateTask("", "Master", g_objSettings.SyncAddress)
 
-        utPhase4 = New clsMasterDataUpdateTask("", "Master", g_objSettings.SyncAddress)
-        CType(utPhase4, clsMasterDataUpdateTask).DownloadEmployees = m_blnDownloadEmployees
-        CType(utPhase4, clsMasterDataUpdateTask).DownloadPaymentTypes = m_blnDownloadPaymentTypes
-        CType(utPhase4, clsMasterDataUpdateTask).DownloadReturnTemplates = m_blnDownloadReturnTemplates
-        CType(utPhase4, clsMasterDataUpdateTask).DownloadVehicles = m_blnDownloadVehicles
-        CType(utPhase4, clsMasterDataUpdateTask).UploadPhotos = m_blnUploadPhotos
-        CType(utPhase4, clsMasterDataUpdateTask).UploadReturns = m_blnUploadReturns
+        utPhase4.DownloadEmployees = m_blnDownloadEmployees
+        utPhase4.DownloadPaymentTypes = m_blnDownloadPaymentTypes
+        utPhase4.DownloadReturnTemplates = m_blnDownloadReturnTemplates
+        utPhase4.DownloadVehicles = m_blnDownloadVehicles
+        utPhase4.UploadPhotos = m_blnUploadPhotos
+        utPhase4.UploadReturns = m_blnUploadReturns
         StartTask(utPhase4)
     End Sub
 
@@ -182,8 +178,6 @@ Public Class frmSync
         'Clear the update list.
         Dim lviTask As ListViewItem
         Dim utTask As clsUpdateTask
-
-        Dim notCleared As New List(Of ListViewItem)
 
         For Each utTask In m_lstUpdateTasks
             RemoveHandler utTask.StatusUpdated, AddressOf UpdateTask_StatusUpdated

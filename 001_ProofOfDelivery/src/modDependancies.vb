@@ -37,7 +37,6 @@ Module modDependancies
                     If objResponse.StatusCode = 200 Then
 
                         Dim myBuffer(4095) As Byte
-                        Dim length As Integer = objResponse.ContentLength
                         Dim byteGrabbed As Integer
                         Using myWriter As FileStream = File.Create("\Temp\temp.CAB")
                             Using objStream = objResponse.GetResponseStream()

@@ -57,7 +57,6 @@ Public Class UpdateController
                     'Last update matches
                     Return False
                 End If
-                Dim lngContentLen As Integer = httResponse.ContentLength
                 Dim bData(4095) As Byte, iBytes As Integer
                 Using ssSave As IO.FileStream = IO.File.Create(IO.Path.Combine(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "install.cab"))
                     Using sPage As IO.Stream = httResponse.GetResponseStream
