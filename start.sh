@@ -8,7 +8,7 @@ set -e
 here=$(cd "$(dirname "$0")" && pwd)
 mkdir -p /etc/mono/registry/LocalMachine/software/apps /Temp
 install -D -m 755 "$here/stubs/wceload/wceload" /windows/wceload.exe
-cd "$here/001_ProofOfDelivery/src/bin/Release/net48"
+cd "$here/ProofOfDelivery/src/bin/Release/net48"
 export MONO_IOMAP=all
 run=(mono "${1:-ProofOfDelivery}.exe")
 [ -n "${DISPLAY:-}" ] || run=(xvfb-run -a -s "-screen 0 240x320x24" bash -c 'matchbox-window-manager -use_titlebar no & exec "$@"' - "${run[@]}")
