@@ -93,12 +93,12 @@ Public Class frmDeliveryList
 
     Private Sub m_sScanner_Scan(ByVal sender As Object, ByVal e As clsScanner.ScannerEventArgs) Handles m_sScanner.Scan
 
-        Dim Orders As DataTable
+        Dim dtOrders As DataTable
 
         If e.Barcode.Length > 0 Then
-            Orders = clsDbOrder.SelectDataTable(SQLCECreateParameter("@InvoiceNo", e.Barcode))
-            If Orders.Rows.Count = 1 Then
-                ItemClicked(Orders.Rows(0))
+            dtOrders = clsDbOrder.SelectDataTable(SQLCECreateParameter("@InvoiceNo", e.Barcode))
+            If dtOrders.Rows.Count = 1 Then
+                ItemClicked(dtOrders.Rows(0))
             Else
                 MsgBox("Invoice not found.", MsgBoxStyle.Critical, "Scan Delivery")
             End If
@@ -120,7 +120,7 @@ Public Class frmDeliveryList
 
     Private Sub dgDeliveries_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dgDeliveries.KeyPress
 
-        If e.KeyChar = ChrW(13) AndAlso dgDeliveries.CurrentRowIndex >= 0 Then
+        If e.KeyChar = ControlChars.Cr AndAlso dgDeliveries.CurrentRowIndex >= 0 Then
             e.Handled = True
             ItemClicked(m_dtOrders.Rows(dgDeliveries.CurrentRowIndex))
         End If

@@ -1,7 +1,7 @@
 Public Class frmMainMenu
 
     Private Sub frmMainMenu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.lblVersion.Text = "Version: " & System.Reflection.Assembly.GetExecutingAssembly.FullName.Split("="c)(1).Split(Chr(44))(0)
+        Me.lblVersion.Text = "Version: " & System.Reflection.Assembly.GetExecutingAssembly.FullName.Split("="c)(1).Split(","c)(0)
     End Sub
 
     Private Sub butDelivery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDelivery.Click

@@ -34,7 +34,7 @@ Module modDependancies
                 objRequest = HttpWebRequest.Create(strUrl)
                 Using objResponse As HttpWebResponse = objRequest.GetResponse()
 
-                    If objResponse.StatusCode = 200 Then
+                    If objResponse.StatusCode = HttpStatusCode.OK Then
 
                         Dim myBuffer(4095) As Byte
                         Dim byteGrabbed As Integer
